@@ -1,0 +1,6 @@
+''' <summary>
+''' Base lookup window; inputs, labels and list are Protected for subclasses.
+''' </summary>
+Public Class frmBaseWin
+
+End Class
