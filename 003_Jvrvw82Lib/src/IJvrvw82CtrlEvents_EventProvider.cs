@@ -82,10 +82,37 @@ namespace Jvrvw82Lib
 			m_ConnectionPointContainer = (System.Runtime.InteropServices.ComTypes.IConnectionPointContainer) container;
 		}
 		
+		event Jvrvw82Lib.IJvrvw82CtrlEvents_ChangeEventHandler Jvrvw82Lib.IJvrvw82CtrlEvents_Event.Change
+		{
+			add { add_Change(value); }
+			remove { remove_Change(value); }
+		}
+		
 		public void Dispose()
 		{
 			Finalize();
 			System.GC.SuppressFinalize(this);
+		}
+		
+		// Unadvises every sink still connected and releases the connection point.
+		public void Finalize()
+		{
+			System.Threading.Monitor.Enter(this);
+			try
+			{
+				if (m_ConnectionPoint != null)
+				{
+					foreach (Jvrvw82Lib.IJvrvw82CtrlEvents_SinkHelper tempSinkHelper in m_aEventSinkHelpers)
+						m_ConnectionPoint.Unadvise(tempSinkHelper.m_dwCookie);
+					System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
+					m_ConnectionPoint = null;
+					m_aEventSinkHelpers = null;
+				}
+			}
+			finally
+			{
+				System.Threading.Monitor.Exit(this);
+			}
 		}
 	}
 }

@@ -68,6 +68,27 @@ namespace Jvrvw82Lib
     public interface IJvrvw82Ctrl
     {
         
+        [DispId(1)]
+        string FileName { [MethodImpl(MethodImplOptions.InternalCall)] [return: MarshalAs(UnmanagedType.BStr)] get; [MethodImpl(MethodImplOptions.InternalCall)] [param: In()] [param: MarshalAs(UnmanagedType.BStr)] set; }
+        
+        [DispId(2)]
+        int Page { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] [param: In()] set; }
+        
+        [DispId(3)]
+        int ToolBar { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] [param: In()] set; }
+        
+        [DispId(4)]
+        int MinPage { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] [param: In()] set; }
+        
+        [DispId(5)]
+        int MaxPage { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] [param: In()] set; }
+        
+        [DispId(6)]
+        int PageCount { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        
+        [DispId(7)]
+        int Copies { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] [param: In()] set; }
+        
         [DispId(30)]
         [MethodImpl(MethodImplOptions.InternalCall)]
         void NextPage();
@@ -128,6 +149,27 @@ namespace Jvrvw82Lib
     public class Jvrvw82CtrlClass : IJvrvw82Ctrl, Jvrvw82Ctrl, IJvrvw82CtrlEvents_Event
     {
         
+        [DispId(1)]
+        public virtual extern string FileName { [MethodImpl(MethodImplOptions.InternalCall)] [return: MarshalAs(UnmanagedType.BStr)] get; [MethodImpl(MethodImplOptions.InternalCall)] [param: In()] [param: MarshalAs(UnmanagedType.BStr)] set; }
+        
+        [DispId(2)]
+        public virtual extern int Page { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] [param: In()] set; }
+        
+        [DispId(3)]
+        public virtual extern int ToolBar { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] [param: In()] set; }
+        
+        [DispId(4)]
+        public virtual extern int MinPage { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] [param: In()] set; }
+        
+        [DispId(5)]
+        public virtual extern int MaxPage { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] [param: In()] set; }
+        
+        [DispId(6)]
+        public virtual extern int PageCount { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        
+        [DispId(7)]
+        public virtual extern int Copies { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] [param: In()] set; }
+        
         [DispId(30)]
         [MethodImpl(MethodImplOptions.InternalCall)]
         public extern virtual void NextPage();
@@ -170,6 +212,30 @@ namespace Jvrvw82Lib
         [MethodImpl(MethodImplOptions.InternalCall)]
         [SpecialName()]
         public extern virtual void set_FieldData([MarshalAs(UnmanagedType.BStr)] string FieldName, [In()] [MarshalAs(UnmanagedType.BStr)] string pVal);
+        
+        public virtual extern event IJvrvw82CtrlEvents_ChangeEventHandler Change;
+    }
+    
+    /// <summary>
+    /// The coclass interface: the Jvrvw82Ctrl that a caller names, served by Jvrvw82CtrlClass.
+    /// </summary>
+    [ComImport()]
+    [Guid("1A273ACC-E191-4A19-A76C-D39055D782F5")]
+    [CoClass(typeof(Jvrvw82CtrlClass))]
+    public interface Jvrvw82Ctrl : IJvrvw82Ctrl, IJvrvw82CtrlEvents_Event
+    {
+    }
+    
+    /// <summary>
+    /// The Change event of the source interface as a .NET event. On a COM object its handlers are
+    /// connected through IJvrvw82CtrlEvents_EventProvider.
+    /// </summary>
+    [ComEventInterface(typeof(IJvrvw82CtrlEvents), typeof(IJvrvw82CtrlEvents_EventProvider))]
+    [TypeLibType(TypeLibTypeFlags.FHidden)]
+    [ComVisible(false)]
+    public interface IJvrvw82CtrlEvents_Event
+    {
+        event IJvrvw82CtrlEvents_ChangeEventHandler Change;
     }
 }
 

@@ -66,7 +66,7 @@ Partial Class frmCfMnt
         '
         'CF_POST
         '
-        Me.CF_POST.AvailableType = CType((Ralletro.ExTextBox.EnumAvailableType.UpperCase Or Ralletro.ExTextBox.EnumAvailableType.NumberOnly), Ralletro.ExTextBox.EnumAvailableType)
+        Me.CF_POST.AvailableType = CType((Ralletro.ExTextBox.EnumAvailableType.HalfRoma Or Ralletro.ExTextBox.EnumAvailableType.HalfKana), Ralletro.ExTextBox.EnumAvailableType)
         Me.CF_POST.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.CF_POST.ImeMode = System.Windows.Forms.ImeMode.Off
         Me.CF_POST.Location = New System.Drawing.Point(80, 18)
@@ -133,7 +133,7 @@ Partial Class frmCfMnt
         '
         'CF_TEL
         '
-        Me.CF_TEL.AvailableType = CType((Ralletro.ExTextBox.EnumAvailableType.UpperCase Or Ralletro.ExTextBox.EnumAvailableType.NumberOnly), Ralletro.ExTextBox.EnumAvailableType)
+        Me.CF_TEL.AvailableType = CType((Ralletro.ExTextBox.EnumAvailableType.HalfRoma Or Ralletro.ExTextBox.EnumAvailableType.HalfKana), Ralletro.ExTextBox.EnumAvailableType)
         Me.CF_TEL.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.CF_TEL.ImeMode = System.Windows.Forms.ImeMode.Off
         Me.CF_TEL.Location = New System.Drawing.Point(80, 72)
@@ -153,7 +153,7 @@ Partial Class frmCfMnt
         '
         'CF_FAX
         '
-        Me.CF_FAX.AvailableType = CType((Ralletro.ExTextBox.EnumAvailableType.UpperCase Or Ralletro.ExTextBox.EnumAvailableType.NumberOnly), Ralletro.ExTextBox.EnumAvailableType)
+        Me.CF_FAX.AvailableType = CType((Ralletro.ExTextBox.EnumAvailableType.HalfRoma Or Ralletro.ExTextBox.EnumAvailableType.HalfKana), Ralletro.ExTextBox.EnumAvailableType)
         Me.CF_FAX.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.CF_FAX.ImeMode = System.Windows.Forms.ImeMode.Off
         Me.CF_FAX.Location = New System.Drawing.Point(80, 90)

@@ -26,7 +26,7 @@ Partial Class frmJiveView
     Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
     Friend WithEvents xb1 As System.Windows.Forms.ToolStripButton
     Friend WithEvents xb2 As System.Windows.Forms.ToolStripButton
-    Friend WithEvents JiveViewCtrl1 As AxJvrvw82Lib.AxJvrvw82Ctrl
+    Friend WithEvents JiveViewCtrl1 As DocumentViewerInterop.DocumentViewerControl
     'メモ: 以下のプロシージャは Windows フォーム デザイナで必要です。
     'Windows フォーム デザイナを使用して変更できます。  
     'コード エディタを使って変更しないでください。
@@ -36,7 +36,7 @@ Partial Class frmJiveView
         Me.ToolStrip1 = New System.Windows.Forms.ToolStrip
         Me.xb1 = New System.Windows.Forms.ToolStripButton
         Me.xb2 = New System.Windows.Forms.ToolStripButton
-        Me.JiveViewCtrl1 = New AxJvrvw82Lib.AxJvrvw82Ctrl
+        Me.JiveViewCtrl1 = New DocumentViewerInterop.DocumentViewerControl
         Me.ToolStrip1.SuspendLayout()
         CType(Me.JiveViewCtrl1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()

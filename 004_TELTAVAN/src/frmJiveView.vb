@@ -1,4 +1,4 @@
-Imports AxJvrvw82Lib
+Imports DocumentViewerInterop
 Partial Public Class frmJiveView
 
     Dim old_height As Integer

@@ -94,7 +94,7 @@ Partial Public Class frmKgMnt
         '
         'KG_CD
         '
-        Me.KG_CD.AvailableType = Ralletro.ExTextBox.EnumAvailableType.IntOnly
+        Me.KG_CD.AvailableType = Ralletro.ExTextBox.EnumAvailableType.Number
         Me.KG_CD.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.KG_CD.Format = "0000000"
         Me.KG_CD.ImeMode = System.Windows.Forms.ImeMode.Off

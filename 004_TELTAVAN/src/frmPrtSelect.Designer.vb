@@ -80,7 +80,7 @@ Partial Class frmPrtSelect
 		'
 		'xscale
 		'
-		Me.xscale.AvailableType = Ralletro.ExTextBox.EnumAvailableType.AvailableNumber
+		Me.xscale.AvailableType = Ralletro.ExTextBox.EnumAvailableType.Number
 		Me.xscale.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
 		Me.xscale.Format = "000"
 		Me.xscale.ImeMode = System.Windows.Forms.ImeMode.Disable
@@ -103,7 +103,7 @@ Partial Class frmPrtSelect
 		'
 		'xypos
 		'
-		Me.xypos.AvailableType = Ralletro.ExTextBox.EnumAvailableType.AvailableNumFormat2
+		Me.xypos.AvailableType = Ralletro.ExTextBox.EnumAvailableType.UInt
 		Me.xypos.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
 		Me.xypos.Format = "#,##0"
 		Me.xypos.ImeMode = System.Windows.Forms.ImeMode.Disable
@@ -126,7 +126,7 @@ Partial Class frmPrtSelect
 		'
 		'xxpos
 		'
-		Me.xxpos.AvailableType = Ralletro.ExTextBox.EnumAvailableType.AvailableNumFormat2
+		Me.xxpos.AvailableType = Ralletro.ExTextBox.EnumAvailableType.UInt
 		Me.xxpos.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
 		Me.xxpos.Format = "#,##0"
 		Me.xxpos.ImeMode = System.Windows.Forms.ImeMode.Disable

@@ -217,7 +217,7 @@ Partial Class frmRfInp
         '
         'total3
         '
-        Me.total3.AvailableType = Ralletro.ExTextBox.EnumAvailableType.LowerCase
+        Me.total3.AvailableType = Ralletro.ExTextBox.EnumAvailableType.Int
         Me.total3.BackColor = System.Drawing.SystemColors.Info
         Me.total3.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.total3.Format = "#,##0"
@@ -243,7 +243,7 @@ Partial Class frmRfInp
         '
         'total2
         '
-        Me.total2.AvailableType = Ralletro.ExTextBox.EnumAvailableType.LowerCase
+        Me.total2.AvailableType = Ralletro.ExTextBox.EnumAvailableType.Int
         Me.total2.BackColor = System.Drawing.SystemColors.Info
         Me.total2.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.total2.Format = "#,##0"
@@ -268,7 +268,7 @@ Partial Class frmRfInp
         '
         'total1
         '
-        Me.total1.AvailableType = Ralletro.ExTextBox.EnumAvailableType.LowerCase
+        Me.total1.AvailableType = Ralletro.ExTextBox.EnumAvailableType.Int
         Me.total1.BackColor = System.Drawing.SystemColors.Info
         Me.total1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.total1.Format = "#,##0"
@@ -294,7 +294,7 @@ Partial Class frmRfInp
         '
         'KG_SUU5
         '
-        Me.KG_SUU5.AvailableType = Ralletro.ExTextBox.EnumAvailableType.LowerCase
+        Me.KG_SUU5.AvailableType = Ralletro.ExTextBox.EnumAvailableType.Int
         Me.KG_SUU5.BackColor = System.Drawing.SystemColors.Info
         Me.KG_SUU5.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.KG_SUU5.Format = "#,##0"
@@ -320,7 +320,7 @@ Partial Class frmRfInp
         '
         'KG_SUU4
         '
-        Me.KG_SUU4.AvailableType = Ralletro.ExTextBox.EnumAvailableType.LowerCase
+        Me.KG_SUU4.AvailableType = Ralletro.ExTextBox.EnumAvailableType.Int
         Me.KG_SUU4.BackColor = System.Drawing.SystemColors.Info
         Me.KG_SUU4.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.KG_SUU4.Format = "#,##0"
@@ -346,7 +346,7 @@ Partial Class frmRfInp
         '
         'KG_SUU3
         '
-        Me.KG_SUU3.AvailableType = Ralletro.ExTextBox.EnumAvailableType.LowerCase
+        Me.KG_SUU3.AvailableType = Ralletro.ExTextBox.EnumAvailableType.Int
         Me.KG_SUU3.BackColor = System.Drawing.SystemColors.Info
         Me.KG_SUU3.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.KG_SUU3.Format = "#,##0"
@@ -372,7 +372,7 @@ Partial Class frmRfInp
         '
         'KG_SUU2
         '
-        Me.KG_SUU2.AvailableType = Ralletro.ExTextBox.EnumAvailableType.LowerCase
+        Me.KG_SUU2.AvailableType = Ralletro.ExTextBox.EnumAvailableType.Int
         Me.KG_SUU2.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.KG_SUU2.Format = "#,##0"
         Me.KG_SUU2.ImeMode = System.Windows.Forms.ImeMode.Disable
@@ -395,7 +395,7 @@ Partial Class frmRfInp
         '
         'KG_SUU1
         '
-        Me.KG_SUU1.AvailableType = Ralletro.ExTextBox.EnumAvailableType.LowerCase
+        Me.KG_SUU1.AvailableType = Ralletro.ExTextBox.EnumAvailableType.Int
         Me.KG_SUU1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.KG_SUU1.Format = "#,##0"
         Me.KG_SUU1.ImeMode = System.Windows.Forms.ImeMode.Disable
@@ -595,7 +595,7 @@ Partial Class frmRfInp
         '
         'xkgcd
         '
-        Me.xkgcd.AvailableType = Ralletro.ExTextBox.EnumAvailableType.NumericOnly
+        Me.xkgcd.AvailableType = Ralletro.ExTextBox.EnumAvailableType.Number
         Me.xkgcd.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.xkgcd.Format = "0000000"
         Me.xkgcd.ImeMode = System.Windows.Forms.ImeMode.Disable
@@ -627,7 +627,7 @@ Partial Class frmRfInp
         '
         'xtax
         '
-        Me.xtax.AvailableType = Ralletro.ExTextBox.EnumAvailableType.NumberandSelection
+        Me.xtax.AvailableType = Ralletro.ExTextBox.EnumAvailableType.UValue
         Me.xtax.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.xtax.DataBindings.Add(New System.Windows.Forms.Binding("Text", My.MySettings.Default, "消費税率", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.xtax.Format = "0.00"

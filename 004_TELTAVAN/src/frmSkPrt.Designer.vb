@@ -196,7 +196,7 @@ Partial Class frmSkPrt
         '
         'xcd2
         '
-        Me.xcd2.AvailableType = Ralletro.ExTextBox.EnumAvailableType.IsNumber
+        Me.xcd2.AvailableType = Ralletro.ExTextBox.EnumAvailableType.Number
         Me.xcd2.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.xcd2.Format = "0000000"
         Me.xcd2.ImeMode = System.Windows.Forms.ImeMode.Disable
@@ -228,7 +228,7 @@ Partial Class frmSkPrt
         '
         'xcd1
         '
-        Me.xcd1.AvailableType = Ralletro.ExTextBox.EnumAvailableType.IsNumber
+        Me.xcd1.AvailableType = Ralletro.ExTextBox.EnumAvailableType.Number
         Me.xcd1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.xcd1.Format = "0000000"
         Me.xcd1.ImeMode = System.Windows.Forms.ImeMode.Disable

@@ -1,0 +1,14 @@
+Public Class frmAbout
+
+    Private Sub frmAbout_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Me.Text = My.Application.Info.Title & "のバージョン情報"
+        Me.LabelProductName.Text = My.Application.Info.Title
+        Me.LabelVersion.Text = "バージョン " & My.Application.Info.Version.ToString
+        Me.LabelCopyright.Text = My.Application.Info.Copyright
+    End Sub
+
+    Private Sub OKButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OKButton.Click
+        Me.Close()
+    End Sub
+
+End Class
