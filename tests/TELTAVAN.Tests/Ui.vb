@@ -1,0 +1,109 @@
+Imports System.Reflection
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+' Drives forms as a user does: keys, typed characters, focus, and answers to modal windows.
+Module Ui
+    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+    Private ReadOnly work As New Concurrent.BlockingCollection(Of Action)
+    Private ReadOnly worker As Threading.Thread = StartWorker()
+
+    ' WinForms under Mono wants one thread: every test body runs on this one, in turn.
+    Private Function StartWorker() As Threading.Thread
+        Dim t As New Threading.Thread(Sub()
+                                          For Each body As Action In work.GetConsumingEnumerable()
+                                              body()
+                                          Next
+                                      End Sub)
+        t.IsBackground = True
+        t.SetApartmentState(Threading.ApartmentState.STA)
+        t.Start()
+        Return t
+    End Function
+
+    ' Runs a test body on the UI thread, then closes every form it left open.
+    Sub OnUi(ByVal body As Action)
+        Dim failure As Exception = Nothing
+        Dim done As New Threading.ManualResetEvent(False)
+        work.Add(Sub()
+                     Try
+                         body()
+                     Catch ex As Exception
+                         failure = ex
+                     End Try
+                     For Each f As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form)())
+                         f.Dispose()
+                     Next
+                     done.Set()
+                 End Sub)
+        done.WaitOne()
+        If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
+    End Sub
+
+    Private Sub CallOn(ByVal target As Object, ByVal name As String, ByVal ParamArray args() As Object)
+        Dim t As Type = target.GetType()
+        Do Until t.GetMethod(name, Flags Or BindingFlags.DeclaredOnly) IsNot Nothing
+            t = t.BaseType
+        Loop
+        t.GetMethod(name, Flags Or BindingFlags.DeclaredOnly).Invoke(target, args)
+    End Sub
+
+    ' A key goes to the form first when it previews keys, then to the control, as in WinForms.
+    Sub Press(ByVal target As Control, ByVal key As Keys)
+        Dim e As New KeyEventArgs(key)
+        Dim form As Form = target.FindForm()
+        If form IsNot Nothing AndAlso form IsNot target AndAlso form.KeyPreview Then CallOn(form, "OnKeyDown", e)
+        If Not e.Handled Then CallOn(target, "OnKeyDown", e)
+    End Sub
+
+    ' Each character arrives as WM_CHAR, as typing does.
+    Sub Type(ByVal box As Control, ByVal text As String)
+        For Each ch As Char In text
+            CallOn(box, "WndProc", Message.Create(box.Handle, &H102, New IntPtr(AscW(ch)), IntPtr.Zero))
+        Next
+    End Sub
+
+    Sub Paste(ByVal box As Control)
+        CallOn(box, "WndProc", Message.Create(box.Handle, &H302, IntPtr.Zero, IntPtr.Zero))
+    End Sub
+
+    ' Moves the focus as a click or Tab does: Leave and Validating on the old control, Enter on
+    ' the new one.
+    Sub Focus(ByVal target As Control)
+        target.FindForm().Activate()
+        target.Focus()
+        Application.DoEvents()
+    End Sub
+
+    Sub CallPrivate(ByVal target As Object, ByVal name As String, ByVal ParamArray args() As Object)
+        CallOn(target, name, args)
+    End Sub
+
+    ' Answers the modal windows that open next, in turn: each action gets the window on top.
+    Sub Answer(ByVal ParamArray actions() As Action(Of Form))
+        Dim queue As New Queue(Of Action(Of Form))(actions)
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   Dim top As Form = Application.OpenForms(Application.OpenForms.Count - 1)
+                                   If Not (top.Modal AndAlso top.Visible) Then Exit Sub
+                                   timer.Stop()
+                                   queue.Dequeue()(top)
+                                   If queue.Count > 0 Then timer.Start()
+                               End Sub
+        timer.Start()
+    End Sub
+
+    ReadOnly OK As Action(Of Form) = Sub(f) f.DialogResult = DialogResult.OK
+    ReadOnly Cancel As Action(Of Form) = Sub(f) f.DialogResult = DialogResult.Cancel
+
+    ' The text of the message box on top, then OK.
+    Function Read(ByVal messages As List(Of String)) As Action(Of Form)
+        Return Sub(f)
+                   For Each c As Control In f.Controls
+                       If TypeOf c IsNot Button Then messages.Add(c.Text)
+                   Next
+                   messages.Add(f.Text)
+                   f.DialogResult = DialogResult.OK
+               End Sub
+    End Function
+End Module
