@@ -96,13 +96,10 @@ Module Ui
     ReadOnly OK As Action(Of Form) = Sub(f) f.DialogResult = DialogResult.OK
     ReadOnly Cancel As Action(Of Form) = Sub(f) f.DialogResult = DialogResult.Cancel
 
-    ' The text of the message box on top, then OK.
+    ' The text of the message box on top (Mono's message box keeps it in a field), then OK.
     Function Read(ByVal messages As List(Of String)) As Action(Of Form)
         Return Sub(f)
-                   For Each c As Control In f.Controls
-                       If TypeOf c IsNot Button Then messages.Add(c.Text)
-                   Next
-                   messages.Add(f.Text)
+                   messages.Add(CStr(f.GetType().GetField("msgbox_text", Flags).GetValue(f)))
                    f.DialogResult = DialogResult.OK
                End Sub
     End Function
