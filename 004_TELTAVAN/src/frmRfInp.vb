@@ -665,7 +665,8 @@ cmdUpdate_Click_Err:
                 Call total_set(0)
 
             Case Else
-                sender(e.ColumnIndex, e.RowIndex).Value = sender(e.ColumnIndex, e.RowIndex).Value
+                ' The cell is not written back here: under Mono the first edit of the new row ends
+                ' before its value is stored, and writing the cell then loses what was typed.
         End Select
 
         Exit Sub
