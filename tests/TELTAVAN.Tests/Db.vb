@@ -32,7 +32,7 @@ Module Db
         Do Until rs.RecordCount = 0 OrElse rs.EOF
             Dim cells As New List(Of String)
             For Each name As String In sql.Substring(7, sql.IndexOf(" from ") - 7).Split(","c)
-                cells.Add(CStr(rs.Fields(name.Trim()).Value))
+                cells.Add(Convert.ToString(rs.Fields(name.Trim()).Value))
             Next
             result.Add(String.Join("|", cells))
             rs.MoveNext()

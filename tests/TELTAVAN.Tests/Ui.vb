@@ -93,8 +93,8 @@ Module Ui
         timer.Start()
     End Sub
 
-    ReadOnly OK As Action(Of Form) = Sub(f) f.DialogResult = DialogResult.OK
-    ReadOnly Cancel As Action(Of Form) = Sub(f) f.DialogResult = DialogResult.Cancel
+    Public ReadOnly OK As Action(Of Form) = Sub(f) f.DialogResult = DialogResult.OK
+    Public ReadOnly Cancel As Action(Of Form) = Sub(f) f.DialogResult = DialogResult.Cancel
 
     ' The text of the message box on top (Mono's message box keeps it in a field), then OK.
     Function Read(ByVal messages As List(Of String)) As Action(Of Form)
@@ -102,5 +102,16 @@ Module Ui
                    messages.Add(CStr(f.GetType().GetField("msgbox_text", Flags).GetValue(f)))
                    f.DialogResult = DialogResult.OK
                End Sub
+    End Function
+    ' Types into a grid cell as a user does: the cell becomes current, is edited, and the edit ends.
+    Sub EditCell(ByVal grid As DataGridView, ByVal column As String, ByVal row As Integer, ByVal text As String)
+        grid.CurrentCell = grid(column, row)
+        grid.BeginEdit(True)
+        grid.EditingControl.Text = text
+        grid.EndEdit()
+    End Sub
+
+    Function Find(ByVal form As Control, ByVal name As String) As Control
+        Return form.Controls.Find(name, True)(0)
     End Function
 End Module
