@@ -55,4 +55,94 @@ Public Class InvoiceEntryTests
             Assert.Equal({"13,086", "1,046", "14,132", "13,086", "313,086", "686,914"}, Totals(form))
              End Sub)
     End Sub
+
+    ' F3 and F2 show the next and previous job of the month, F8 deletes the job's rows, and a save
+    ' without a dated row is refused.
+    <Fact>
+    Public Sub MonthJobsAreBrowsedDeletedAndAnUndatedSaveIsRefused()
+        OnUi(Sub()
+            Db.Fresh()
+            For Each job In {100, 123, 200}
+                Db.Exec("insert into RF (RF_SIME, RF_KG_CD, RF_SEQ, RF_KG_NM, RF_YMD) values (202404, " & job & ", 1, '工事" & job & "', '2024/4/1')")
+            Next
+            Db.Exec("insert into RF (RF_SIME, RF_KG_CD, RF_SEQ, RF_KG_NM) values (202405, 300, 1, 'next month')")
+            Dim form As New frmRfInp
+            form.Show()
+            form.xsime.Value = #4/15/2024#
+            OpenJob(form, "123")
+            Focus(form.xkgnm)
+            Press(form.xkgnm, Keys.F3)
+            Dim afterNext As String = form.xkgcd.Text & " " & form.xkgnm.Text
+            Press(form.xkgnm, Keys.F3)
+            Dim atLast As String = form.xkgcd.Text
+            Press(form.xkgnm, Keys.F2)
+            Press(form.xkgnm, Keys.F2)
+            Assert.Equal({"0000200 工事200", "0000200", "0000100 工事100"}, {afterNext, atLast, form.xkgcd.Text & " " & form.xkgnm.Text})
+            Answer(OK)
+            Press(form.xkgnm, Keys.F8)
+            Assert.Equal({"123", "200"}, Db.Rows("select RF_KG_CD from RF where RF_SIME=202404 order by RF_KG_CD"))
+            OpenJob(form, "555")
+            Focus(form.xrf)
+            EditCell(form.xrf, "YMD", 0, "")
+            Dim messages As New List(Of String)
+            Answer(Read(messages))
+            Press(form.xrf, Keys.F12)
+            Assert.Equal({"明細が入力されていません/登録できません"}, messages)
+            Assert.Equal(0, CInt(Db.Rows("select count(*) from RF where RF_KG_CD=555")(0)))
+             End Sub)
+    End Sub
+
+    ' The tax rate is a user setting: closing the window saves it for the next start.
+    <Fact>
+    Public Sub TaxRateIsKeptAcrossARestart()
+        OnUi(Sub()
+            Db.Fresh()
+            Dim form As New frmRfInp
+            form.Show()
+            form.xtax.Text = "10.00"
+            form.Close()
+            TELTAVAN.My.MySettings.Default.Reload()
+            Dim kept As String = TELTAVAN.My.MySettings.Default.消費税率
+            TELTAVAN.My.MySettings.Default.消費税率 = "8.00"
+            TELTAVAN.My.MySettings.Default.Save()
+            Assert.Equal("10.00", kept)
+             End Sub)
+    End Sub
+
+    ' Pasted tab-separated lines become rows above the current one and count in the totals; rows
+    ' copy to the clipboard and delete; descriptions become suggestions in the description column.
+    <Fact>
+    Public Sub GridRowsArePastedCopiedAndDeleted()
+        OnUi(Sub()
+            Db.Fresh()
+            Db.Exec("insert into RF (RF_SIME, RF_KG_CD, RF_SEQ, RF_YMD, RF_COM, RF_SUU, RF_TAN, RF_GAK) values (202404, 1, 1, '2024/4/1', 'Z', 1, 1000, 1000)")
+            Dim form As New frmRfInp
+            form.Show()
+            form.xsime.Value = #4/15/2024#
+            OpenJob(form, "1")
+            Focus(form.xrf)
+            form.xrf.CurrentCell = form.xrf("YMD", 0)
+            Clipboard.SetText("2024/4/2" & vbTab & vbTab & "A" & vbTab & "1" & vbTab & "m" & vbTab & "100" & vbTab & "100" & vbCrLf &
+                              "2024/4/3" & vbTab & vbTab & "B" & vbTab & "2" & vbTab & "m" & vbTab & "50" & vbTab & "100" & vbCrLf)
+            Answer(OK)
+            form.貼り付けToolStripMenuItem.PerformClick()
+            Assert.Equal({"2024/4/2||A|1|m|100|100|", "2024/4/3||B|2|m|50|100|", "2024/4/1||Z|1.00||1,000.00|1,000|"}, Grid(form))
+            Assert.Equal("1,200", form.total1.Text)
+            form.xrf.CurrentCell = form.xrf("COM", 2)
+            form.xrf.BeginEdit(True)
+            Dim suggestions = CType(form.xrf.EditingControl, TextBox).AutoCompleteCustomSource.Cast(Of String)().ToList()
+            form.xrf.EndEdit()
+            Assert.Equal({"Z", "A", "B"}, suggestions)
+            form.xrf.ClearSelection()
+            form.xrf.Rows(2).Selected = True
+            form.コピーToolStripMenuItem.PerformClick()
+            Assert.Contains("2024/4/1" & vbTab & vbTab & "Z" & vbTab & "1.00", Clipboard.GetText())
+            form.xrf.ClearSelection()
+            form.xrf.Rows(0).Selected = True
+            form.xrf.Rows(1).Selected = True
+            form.削除ToolStripMenuItem.PerformClick()
+            Assert.Equal({"2024/4/1||Z|1.00||1,000.00|1,000|"}, Grid(form))
+            Assert.Equal("1,000", form.total1.Text)
+             End Sub)
+    End Sub
 End Class
