@@ -37,6 +37,8 @@ Module Ui
                      done.Set()
                  End Sub)
         done.WaitOne()
+        If failure Is Nothing AndAlso unanswered IsNot Nothing Then failure = New Exception(unanswered)
+        unanswered = Nothing
         If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
     End Sub
 
@@ -79,15 +81,28 @@ Module Ui
         CallOn(target, name, args)
     End Sub
 
+    Private unanswered As String
+
     ' Answers the modal windows that open next, in turn: each action gets the window on top.
+    ' One that does not open within ten seconds fails the test, and its windows are closed.
     Sub Answer(ByVal ParamArray actions() As Action(Of Form))
         Dim queue As New Queue(Of Action(Of Form))(actions)
         Dim timer As New Timer With {.Interval = 100}
+        Dim waited As Integer = 0
         AddHandler timer.Tick, Sub()
                                    Dim top As Form = Application.OpenForms(Application.OpenForms.Count - 1)
+                                   waited += 1
+                                   If waited > 100 Then
+                                       timer.Stop()
+                                       unanswered = "no window to answer after " & top.GetType().Name
+                                       For Each f As Form In Application.OpenForms
+                                           If f.Modal Then f.DialogResult = DialogResult.Cancel
+                                       Next
+                                   End If
                                    If Not (top.Modal AndAlso top.Visible) Then Exit Sub
                                    timer.Stop()
                                    queue.Dequeue()(top)
+                                   waited = 0
                                    If queue.Count > 0 Then timer.Start()
                                End Sub
         timer.Start()
