@@ -109,7 +109,8 @@ Partial Public Class frmJiveView
             base_ylen = Me.Height
         End If
 
-        Me.Visible = False
+        ' The dialog ends through its result: under Mono, hiding it leaves the calling window disabled.
+        Me.DialogResult = DialogResult.Cancel
 
     End Sub
 

@@ -279,7 +279,8 @@ Public Class frmKgWin
         base_ylen = Me.Height
         ' The geometry is stored before hiding, because hiding ends ShowDialog and win_job returns
         ' these values. FormClosing also comes here, so closing the window records them too.
-        Me.Visible = 0
+        ' The dialog ends through its result: under Mono, hiding it leaves the calling window disabled.
+        Me.DialogResult = DialogResult.Cancel
     End Sub
 
     Private Sub xCmdBtn1_Click()

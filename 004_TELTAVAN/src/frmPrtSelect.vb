@@ -112,7 +112,8 @@ Public Class frmPrtSelect
 		Call cmdClose_click()
 	End Sub
 	Private Sub cmdClose_click()
-		Me.Visible = False
+		' The dialog ends through its result: under Mono, hiding it leaves the calling window disabled.
+		Me.DialogResult = DialogResult.Cancel
 	End Sub
 
 	Private Sub xprt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles xprt.Click

@@ -381,7 +381,8 @@ Public Class frmRfWin
         base_xlen = Me.Width
         base_ylen = Me.Height
 
-        Me.Visible = False
+        ' The dialog ends through its result: under Mono, hiding it leaves the calling window disabled.
+        Me.DialogResult = DialogResult.Cancel
     End Sub
 
     '---------------------------------------------------------------------------------------
