@@ -78,11 +78,13 @@ Public Class Jvrvw82Viewer
     End Sub
 
     Public Sub PrintOut() Implements IJvrvw82Ctrl.PrintOut
+        Dim printed As New List(Of String)
         For copy As Integer = 1 To Copies
             For number As Integer = MinPage To MaxPage
-                Console.Out.Write(_pages(number - 1))
+                printed.Add(_pages(number - 1))
             Next
         Next
+        Console.Out.Write(String.Join(vbFormFeed, printed))
     End Sub
 
     Public Sub PageCopy() Implements IJvrvw82Ctrl.PageCopy

@@ -41,7 +41,7 @@ Public Class MasterTests
                               End Sub)
                        Press(w.KG_CD, Keys.F4)
                        seen.Add(w.KG_CD.Text & " " & w.KG_NM.Text)
-                       w.DialogResult = DialogResult.Cancel
+                       w.Close()
                    End Sub)
             main.KgMntTSMItem.PerformClick()
             Assert.Equal({"工事情報【登録モード】", "0000020 工事20", "0000010 工事十 工事情報【修正モード】", "20|工事20", "0000020 工事20"}, seen)
