@@ -104,7 +104,8 @@ namespace Jvrvw82Lib
 				{
 					foreach (Jvrvw82Lib.IJvrvw82CtrlEvents_SinkHelper tempSinkHelper in m_aEventSinkHelpers)
 						m_ConnectionPoint.Unadvise(tempSinkHelper.m_dwCookie);
-					System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
+					if (System.Runtime.InteropServices.Marshal.IsComObject(m_ConnectionPoint))
+						System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
 					m_ConnectionPoint = null;
 					m_aEventSinkHelpers = null;
 				}

@@ -2,7 +2,7 @@ Public Class PrintingTests
 
     ' Opens 請求書 from the menu, lets setup prepare it, runs F12 and gives back what the report
     ' control sent to standard output (printer output), split into pages.
-    Private Shared Function Print(ByVal setup As Action(Of frmSkPrt), Optional ByVal messages As List(Of String) = Nothing) As List(Of String)
+    Private Shared Function Print(ByVal setup As Action(Of frmSkPrt), Optional ByVal messages As List(Of String) = Nothing, Optional ByVal blankForm As Boolean = False) As List(Of String)
         Dim main As New frmRfInp
         main.Show()
         Dim output As New IO.StringWriter
@@ -18,7 +18,7 @@ Public Class PrintingTests
                    Dim stdout = Console.Out
                    Console.SetOut(output)
                    If messages IsNot Nothing Then Answer(Read(messages))
-                   Press(w.xjob, Keys.F12)
+                   If blankForm Then w.白紙印刷ToolStripMenuItem.PerformClick() Else Press(w.xjob, Keys.F12)
                    Console.SetOut(stdout)
                    w.DialogResult = DialogResult.Cancel
                End Sub)
@@ -188,6 +188,18 @@ Public Class PrintingTests
             main.請求書PToolStripMenuItem.PerformClick()
             Dim menu As String = "プリンタ選択(PRN1) XPOS=00050 YPOS=00020 SCALE=090"
             Assert.Equal({menu, menu, "0000005-0000009 TrueFalse"}, seen)
+             End Sub)
+    End Sub
+    ' The blank form for hand entry prints one sheet per checked copy, with empty date fields.
+    <Fact>
+    Public Sub BlankFormPrintsOneSheetPerCopy()
+        OnUi(Sub()
+            Db.Fresh()
+            Dim pages = Print(Sub(w)
+                                  w.xkb1.Checked = True
+                                  w.xkb3.Checked = True
+                              End Sub, blankForm:=True)
+            Assert.Equal({"提出用     年   月締", "取引先控     年   月締"}, pages.Select(Function(p) Field(p, "PTYPE") & " " & Field(p, "PSIME")))
              End Sub)
     End Sub
 End Class

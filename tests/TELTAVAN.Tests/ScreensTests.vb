@@ -47,4 +47,27 @@ Public Class ScreensTests
                           "frmSkPrt F1+ F12+", "frmPrtSelect F1+ F12+", "frmJiveView"}, seen)
              End Sub)
     End Sub
+
+    ' バージョン情報 shows the program's title and version; ヘルプの表示 asks for TELTAVAN.chm,
+    ' which under Mono ends in the help viewer's message.
+    <Fact>
+    Public Sub AboutAndHelpFromTheHelpMenu()
+        OnUi(Sub()
+            Db.Fresh()
+            Dim main As New frmRfInp
+            main.Show()
+            Dim about As String = ""
+            Answer(Sub(f)
+                       Dim a = CType(f, frmAbout)
+                       about = a.LabelProductName.Text & " " & a.LabelVersion.Text
+                       a.OKButton.PerformClick()
+                   End Sub)
+            main.バージョン情報AToolStripMenuItem.PerformClick()
+            Dim messages As New List(Of String)
+            Answer(Read(messages))
+            main.IGヘルプToolStripMenuItem.PerformClick()
+            Assert.Equal("TELTAVAN バージョン 1.0.0.0", about)
+            Assert.Single(messages)
+             End Sub)
+    End Sub
 End Class
