@@ -43,6 +43,7 @@ Public Class SearchWindowTests
             Assert.Equal(Enumerable.Range(1, 60).Where(Function(i) i Mod 6 = 0).Select(Function(i) Format(i, "0000000")), pages(3))
             Assert.Equal(Enumerable.Range(1, 60).Where(Function(i) i Mod 2 = 0 OrElse i Mod 3 = 0).Take(size).Select(Function(i) Format(i, "0000000")), pages(4))
             Assert.Equal({"0000003", "odd three"}, {form.xkgcd.Text, form.xkgnm.Text})
+            Assert.True(form.Enabled)
              End Sub)
     End Sub
 
