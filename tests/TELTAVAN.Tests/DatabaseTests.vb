@@ -15,6 +15,22 @@ Public Class DatabaseTests
              End Sub)
     End Sub
 
+    ' Without the database file, Main shows the error and ends.
+    <Fact>
+    Public Sub StartWithoutTheDatabaseShowsTheErrorAndEnds()
+        OnUi(Sub()
+            Db.Fresh()
+            data_Connection.Close()
+            IO.File.Delete(Db.File)
+            Dim messages As New List(Of String)
+            Answer(Read(messages))
+            modProg.Main()
+            Db.Fresh()
+            Assert.Equal({"ファイル '" & LCase(Application.StartupPath) & "\LORROTEC-ELVIBEX.mdb' が見つかりません。"}, messages)
+            Assert.Empty(Application.OpenForms)
+             End Sub)
+    End Sub
+
     Private Shared Sub RunMain(ByVal act As Action(Of Form))
         Dim timer As New Timer With {.Interval = 300}
         AddHandler timer.Tick, Sub()
