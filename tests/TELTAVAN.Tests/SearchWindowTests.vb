@@ -4,6 +4,15 @@ Public Class SearchWindowTests
         Return CType(Find(window, "xlist"), ListView).Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(column).Text).ToList()
     End Function
 
+    ' The first page, the next one (Right) and the first again (Left), by the given column.
+    Private Shared Sub Page(ByVal window As Form, ByVal column As Integer, ByVal pages As List(Of List(Of String)))
+        pages.Add(Listed(window, column))
+        Press(Find(window, "xlist"), Keys.Right)
+        pages.Add(Listed(window, column))
+        Press(Find(window, "xlist"), Keys.Left)
+        pages.Add(Listed(window, column))
+    End Sub
+
     ' F4 on the job code: the window lists KG from the code on, pages forward and back, filters by
     ' keywords joined by and, then by or, and hands the chosen code back.
     <Fact>
@@ -19,11 +28,7 @@ Public Class SearchWindowTests
             Dim pages As New List(Of List(Of String))
             Answer(Sub(w)
                        Dim list As Control = Find(w, "xlist")
-                       pages.Add(Listed(w, 0))
-                       Press(list, Keys.Right)
-                       pages.Add(Listed(w, 0))
-                       Press(list, Keys.Left)
-                       pages.Add(Listed(w, 0))
+                       Page(w, 0, pages)
                        Find(w, "xtxt2").Text = "even"
                        Find(w, "xtxt3").Text = "three"
                        Press(Find(w, "xtxt2"), Keys.Enter)
@@ -66,11 +71,7 @@ Public Class SearchWindowTests
             Dim pages As New List(Of List(Of String))
             Answer(Sub(w)
                        Dim list As Control = Find(w, "xlist")
-                       pages.Add(Listed(w, 1))
-                       Press(list, Keys.Right)
-                       pages.Add(Listed(w, 1))
-                       Press(list, Keys.Left)
-                       pages.Add(Listed(w, 1))
+                       Page(w, 1, pages)
                        Find(w, "xtxt2").Text = "five"
                        Press(Find(w, "xtxt2"), Keys.Enter)
                        pages.Add(Listed(w, 0).Zip(Listed(w, 1), Function(m, c) m & " " & c).ToList())
