@@ -1,7 +1,7 @@
 Public Class PrintingTests
 
-    ' Opens 請求書 from the menu, lets setup prepare it, runs F12 and gives back what the report
-    ' control sent to standard output (printer output), split into pages.
+    ' Opens 請求書 from the menu, lets setup prepare it (printer output unless it chooses
+    ' another), runs F12 and gives back what went to standard output, split into pages.
     Private Shared Function Print(ByVal setup As Action(Of frmSkPrt), Optional ByVal messages As List(Of String) = Nothing, Optional ByVal blankForm As Boolean = False) As List(Of String)
         Dim main As New frmRfInp
         main.Show()
@@ -12,8 +12,8 @@ Public Class PrintingTests
                    For Each box In {w.xkb1, w.xkb2, w.xkb3, w.xkb4, w.xkb5}
                        box.Checked = False
                    Next
-                   setup(w)
                    w.xjob.SelectedIndex = 1
+                   setup(w)
                    Focus(w.xjob)
                    Dim stdout = Console.Out
                    Console.SetOut(output)
@@ -107,40 +107,23 @@ Public Class PrintingTests
             For code = 1 To 13
                 AddJob(code, 1, 1000)
             Next
-            Dim main As New frmRfInp
-            main.Show()
             Dim seen As New List(Of String)
-            Dim printed As New IO.StringWriter
-            Answer(Sub(f)
-                       Dim w = CType(f, frmSkPrt)
-                       w.xsime.Value = #4/1/2024#
-                       w.xjob.SelectedIndex = 0
-                       w.xkb1.Checked = True
-                       w.xkb2.Checked = False
-                       w.xkb3.Checked = False
-                       w.xkb4.Checked = False
-                       w.xkb5.Checked = False
-                       Focus(w.xjob)
-                       Answer(Sub(v)
-                                  Dim view = CType(v, frmJiveView).JiveViewCtrl1
-                                  Dim changes As Integer = 0
-                                  AddHandler view.Change, Sub(sender, e) changes += 1
-                                  seen.Add(view.PageCount & " " & view.Page)
-                                  Dim viewer = CType(view.Controls(0), Jvrvw82Lib.IJvrvw82Ctrl)
-                                  viewer.NextPage()
-                                  seen.Add(changes & " " & view.Page & " " & view.Controls(0).Controls(0).Text.Split(ChrW(13))(0))
-                                  Dim stdout = Console.Out
-                                  Console.SetOut(printed)
-                                  Press(v, Keys.F12)
-                                  Console.SetOut(stdout)
-                                  Press(v, Keys.F1)
-                              End Sub)
-                       Press(w.xjob, Keys.F12)
-                       w.DialogResult = DialogResult.Cancel
-                   End Sub)
-            main.請求書PToolStripMenuItem.PerformClick()
+            Dim printed = Print(Sub(w)
+                                    w.xjob.SelectedIndex = 0
+                                    w.xkb1.Checked = True
+                                    Answer(Sub(v)
+                                               Dim view = CType(v, frmJiveView).JiveViewCtrl1
+                                               Dim changes As Integer = 0
+                                               AddHandler view.Change, Sub(sender, e) changes += 1
+                                               seen.Add(view.PageCount & " " & view.Page)
+                                               CType(view.Controls(0), Jvrvw82Lib.IJvrvw82Ctrl).NextPage()
+                                               seen.Add(changes & " " & view.Page & " " & view.Controls(0).Controls(0).Text.Split(ChrW(13))(0))
+                                               Press(v, Keys.F12)
+                                               Press(v, Keys.F1)
+                                           End Sub)
+                                End Sub)
             Assert.Equal({"2 1", "1 2 #PAGE 2 FORM 1"}, seen)
-            Assert.Equal(2, printed.ToString().Split(vbFormFeed(0)).Length)
+            Assert.Equal(2, printed.Count)
              End Sub)
     End Sub
 

@@ -83,12 +83,13 @@ Module Ui
 
     Private unanswered As String
 
-    ' Answers the modal windows that open next, in turn: each action gets the window on top.
+    ' Answers the modal windows that open next, in turn: each action gets the new window on top.
     ' One that does not open within ten seconds fails the test, and its windows are closed.
     Sub Answer(ByVal ParamArray actions() As Action(Of Form))
         Dim queue As New Queue(Of Action(Of Form))(actions)
         Dim timer As New Timer With {.Interval = 100}
         Dim waited As Integer = 0
+        Dim under As Form = If(Application.OpenForms.Count = 0, Nothing, Application.OpenForms(Application.OpenForms.Count - 1))
         AddHandler timer.Tick, Sub()
                                    Dim top As Form = Application.OpenForms(Application.OpenForms.Count - 1)
                                    waited += 1
@@ -99,7 +100,7 @@ Module Ui
                                            If f.Modal Then f.DialogResult = DialogResult.Cancel
                                        Next
                                    End If
-                                   If Not (top.Modal AndAlso top.Visible) Then Exit Sub
+                                   If top Is under OrElse Not (top.Modal AndAlso top.Visible) Then Exit Sub
                                    timer.Stop()
                                    queue.Dequeue()(top)
                                    waited = 0
