@@ -7,8 +7,4 @@ Public Class frmAbout
         Me.LabelCopyright.Text = My.Application.Info.Copyright
     End Sub
 
-    Private Sub OKButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OKButton.Click
-        Me.Close()
-    End Sub
-
 End Class
