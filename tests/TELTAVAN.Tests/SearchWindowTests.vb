@@ -13,6 +13,17 @@ Public Class SearchWindowTests
         pages.Add(Listed(window, column))
     End Sub
 
+    ' The first page lists codes 1 to its size, the next one starts after it, and the first comes
+    ' back; gives the page size.
+    Private Shared Function CheckPaging(ByVal pages As List(Of List(Of String)), ByVal most As Integer) As Integer
+        Dim size As Integer = pages(0).Count
+        Assert.InRange(size, 2, most)
+        Assert.Equal(Enumerable.Range(1, size).Select(Function(i) Format(i, "0000000")), pages(0))
+        Assert.Equal(Format(size + 1, "0000000"), pages(1)(0))
+        Assert.Equal(pages(0), pages(2))
+        Return size
+    End Function
+
     ' F4 on the job code: the window lists KG from the code on, pages forward and back, filters by
     ' keywords joined by and, then by or, and hands the chosen code back.
     <Fact>
@@ -40,11 +51,7 @@ Public Class SearchWindowTests
                        Press(list, Keys.Enter)
                    End Sub)
             Press(form.xkgcd, Keys.F4)
-            Dim size As Integer = pages(0).Count
-            Assert.InRange(size, 2, 30)
-            Assert.Equal(Enumerable.Range(1, size).Select(Function(i) Format(i, "0000000")), pages(0))
-            Assert.Equal(Format(size + 1, "0000000"), pages(1)(0))
-            Assert.Equal(pages(0), pages(2))
+            Dim size As Integer = CheckPaging(pages, 30)
             Assert.Equal(Enumerable.Range(1, 60).Where(Function(i) i Mod 6 = 0).Select(Function(i) Format(i, "0000000")), pages(3))
             Assert.Equal(Enumerable.Range(1, 60).Where(Function(i) i Mod 2 = 0 OrElse i Mod 3 = 0).Take(size).Select(Function(i) Format(i, "0000000")), pages(4))
             Assert.Equal({"0000003", "odd three"}, {form.xkgcd.Text, form.xkgnm.Text})
@@ -79,11 +86,7 @@ Public Class SearchWindowTests
                        Press(list, Keys.Enter)
                    End Sub)
             Press(form.xsime, Keys.F4)
-            Dim size As Integer = pages(0).Count
-            Assert.InRange(size, 2, 14)
-            Assert.Equal(Enumerable.Range(1, size).Select(Function(i) Format(i, "0000000")), pages(0))
-            Assert.Equal(Format(size + 1, "0000000"), pages(1)(0))
-            Assert.Equal(pages(0), pages(2))
+            Dim size As Integer = CheckPaging(pages, 14)
             Assert.Equal({"2024年04月 0000005", "2024年04月 0000010", "2024年04月 0000015", "2024年05月 0000020", "2024年05月 0000025", "2024年05月 0000030"}.Take(size), pages(3))
             Assert.Equal({"2024年05月", "0000020", "five"}, {Format(form.xsime.Value, "yyyy年MM月"), form.xkgcd.Text, form.xkgnm.Text})
             Assert.Equal(2, form.xrf.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow))
