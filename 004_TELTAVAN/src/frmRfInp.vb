@@ -212,7 +212,9 @@ Public Class frmRfInp
         If Me.WindowState = FormWindowState.Normal Then
             Call krfrm_ado_pos_write(datFRM, SQL_USER_NAME, Me.Name, Me.Location.X, Me.Location.Y, Me.Size.Width, Me.Size.Height)
         End If
-        ' This also saves the tax rate bound to xtax.
+        ' This also saves the tax rate bound to xtax; it is assigned first, since a setting never
+        ' assigned is saved empty under Mono.
+        My.Settings.消費税率 = Me.xtax.Text
         My.Settings.Save()
         Me.Dispose()
     End Sub

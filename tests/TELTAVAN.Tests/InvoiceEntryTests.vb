@@ -92,20 +92,31 @@ Public Class InvoiceEntryTests
              End Sub)
     End Sub
 
-    ' The tax rate is a user setting: closing the window saves it for the next start.
+    ' The tax rate is a user setting: closing the window saves the rate shown, untouched or typed,
+    ' for the next start, beginning from no saved settings file.
     <Fact>
     Public Sub TaxRateIsKeptAcrossARestart()
         OnUi(Sub()
             Db.Fresh()
+            Dim settings = TELTAVAN.My.MySettings.Default
+            For Each saved In IO.Directory.GetFiles(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "user.config", IO.SearchOption.AllDirectories)
+                If saved.Contains("TELTAVAN.Tests") Then IO.File.Delete(saved)
+            Next
+            settings.Reload()
             Dim form As New frmRfInp
+            form.Show()
+            form.Close()
+            settings.Reload()
+            Dim untouched As String = settings.消費税率
+            form = New frmRfInp
             form.Show()
             form.xtax.Text = "10.00"
             form.Close()
-            TELTAVAN.My.MySettings.Default.Reload()
-            Dim kept As String = TELTAVAN.My.MySettings.Default.消費税率
-            TELTAVAN.My.MySettings.Default.消費税率 = "8.00"
-            TELTAVAN.My.MySettings.Default.Save()
-            Assert.Equal("10.00", kept)
+            settings.Reload()
+            Dim typed As String = settings.消費税率
+            settings.消費税率 = "8.00"
+            settings.Save()
+            Assert.Equal({"8.00", "10.00"}, {untouched, typed})
              End Sub)
     End Sub
 
