@@ -54,8 +54,13 @@ Partial Public Class frmJiveView
         'モーダルフォームオープン
         '------------------------------------------------------------------------------
 
-        Me.Location = New System.Drawing.Point(xpos, ypos)
-        Me.Size = New System.Drawing.Point(xlen, ylen)
+        ' A position or size of all zeros keeps the designer's placement.
+        If xpos <> 0 Or ypos <> 0 Then
+            Me.Location = New System.Drawing.Point(xpos, ypos)
+        End If
+        If xlen <> 0 Or ylen <> 0 Then
+            Me.Size = New System.Drawing.Point(xlen, ylen)
+        End If
 
         Me.Text = titol
 

@@ -99,7 +99,8 @@ Public Class PrintingTests
     End Sub
 
     ' Screen output: frmJiveView shows page 1 of the document through DocumentViewerControl, whose
-    ' Change fires when the viewer moves a page; F12 prints the pages, F1 closes.
+    ' Change fires when the viewer moves a page; F12 prints the pages, F1 closes. With no stored
+    ' geometry the first preview keeps the designer's size, and closing stores it in KRFRM.
     <Fact>
     Public Sub PreviewShowsTheDocumentThroughTheViewer()
         OnUi(Sub()
@@ -108,11 +109,14 @@ Public Class PrintingTests
                 AddJob(code, 1, 1000)
             Next
             Dim seen As New List(Of String)
+            Dim bounds As String = Nothing
             Dim printed = Print(Sub(w)
                                     w.xjob.SelectedIndex = 0
                                     w.xkb1.Checked = True
                                     Answer(Sub(v)
                                                Dim view = CType(v, frmJiveView).JiveViewCtrl1
+                                               seen.Add(v.Size.ToString())
+                                               bounds = v.Left & "|" & v.Top & "|" & v.Width & "|" & v.Height
                                                Dim changes As Integer = 0
                                                AddHandler view.Change, Sub(sender, e) changes += 1
                                                seen.Add(view.PageCount & " " & view.Page)
@@ -122,8 +126,10 @@ Public Class PrintingTests
                                                Press(v, Keys.F1)
                                            End Sub)
                                 End Sub)
-            Assert.Equal({"2 1", "1 2 #PAGE 2 FORM 1"}, seen)
+            Dim designer As New frmJiveView
+            Assert.Equal({designer.Size.ToString(), "2 1", "1 2 #PAGE 2 FORM 1"}, seen)
             Assert.Equal(2, printed.Count)
+            Assert.Equal({bounds}, Db.Rows("select XPOS, YPOS, XLEN, YLEN from KRFRM where CD = 'frmSkPrt:frmJivPre'"))
              End Sub)
     End Sub
 
