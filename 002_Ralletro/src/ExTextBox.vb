@@ -326,10 +326,10 @@ Public NotInheritable Class ExTextBox
                 Return ToDouble(nText).ToString(nFormat)
 
             Case EnumAvailableType.Int
-                ' Minusではない数値がMaxLength上限の桁数となる場合の対象。
+                ' Minusではない数値がMaxLength上限の桁数を超える場合の対象。
                 Dim dumVal As Double = ToDouble(nText)
                 nText = dumVal.ToString()
-                If iMaxLength = nText.Length Then
+                If iMaxLength < nText.Length Then
                     If nText.Substring(0, 1) <> "-" Then
                         nText = nText.Substring(1)
                     End If
@@ -442,7 +442,7 @@ Public NotInheritable Class ExTextBox
             Case 3
                 ' The year part is completed to four digits from the front of the current
                 ' year, so a two-digit year takes the current century.
-                nDate = iYear.Substring(0, 4 - iResource(0).Length) & iResource(0) _
+                nDate = iYear.Substring(0, Math.Max(0, 4 - iResource(0).Length)) & iResource(0) _
                     & iResource(1).PadLeft(2, "0"c) & iResource(2).PadLeft(2, "0"c)
         End Select
         Return nDate
@@ -599,6 +599,10 @@ Public NotInheritable Class ExTextBox
 
             Case EnumAvailableType.Date
                 Return "0123456789/"
+
+            Case EnumAvailableType.UserDefine
+                ' Until PermDefine is set, no character is allowed, as in the designer.
+                Return ""
         End Select
     End Function
 

@@ -45,7 +45,9 @@ Public Class ExTextBoxTests
             Dim user = Box(EnumAvailableType.UserDefine, "")
             user.PermDefine = "12"
             Type(user, "１2x")
-            Assert.Equal({"12", "ａｂ", "a１", "ｶﾞ", "2"}, {number.Text, full.Text, none.Text, kana.Text, user.Text})
+            Dim undefined = Box(EnumAvailableType.UserDefine, "")
+            Type(undefined, "1x")
+            Assert.Equal({"12", "ａｂ", "a１", "ｶﾞ", "2", ""}, {number.Text, full.Text, none.Text, kana.Text, user.Text, undefined.Text})
              End Sub)
     End Sub
 
@@ -88,7 +90,7 @@ Public Class ExTextBoxTests
             For Each b In {int, value, code, emptyCode}
                 LeaveBox(b)
             Next
-            Assert.Equal({"2,345", "1,234.50", "0000042", ""}, {int.Text, value.Text, code.Text, emptyCode.Text})
+            Assert.Equal({"12,345", "1,234.50", "0000042", ""}, {int.Text, value.Text, code.Text, emptyCode.Text})
              End Sub)
     End Sub
 
@@ -97,14 +99,14 @@ Public Class ExTextBoxTests
         OnUi(Sub()
             Dim year As String = Today.ToString("yyyy")
             Dim results As New List(Of String)
-            For Each typed In {"3/7", "240307", "13/45"}
+            For Each typed In {"3/7", "240307", "13/45", "20245/3/7"}
                 Dim d = Box(EnumAvailableType.Date, "yyyy/MM/dd")
                 Focus(d)
                 d.Text = typed
                 LeaveBox(d)
                 results.Add(d.Text)
             Next
-            Assert.Equal({year & "/03/07", "2024/03/07", "13/45"}, results)
+            Assert.Equal({year & "/03/07", "2024/03/07", "13/45", "20245/3/7"}, results)
              End Sub)
     End Sub
 
