@@ -143,6 +143,7 @@ Public Class frmCfMnt
         If cf_select(datCF, 2, 3, 1) = 0 Then
             Call ftoc()
             jobtype = 1
+            Call jobtype_set()
         Else
             jobtype = 0
         End If
@@ -231,9 +232,8 @@ err_Renamed:
 	End Sub
 
 	Private Sub ctof()
-		' Errors are skipped here, so cmdUpdate_Click still calls Update even if copying the
-		' controls to fields fails partway.
-		On Error Resume Next
+		' An error in copying the controls to fields goes to cmdUpdate_Click, which rolls the save
+		' back.
 		' CF_CD is always 1, which keeps this a single-record table and matches the key used by
 		' load and delete.
 		datCF.Fields("CF_CD").Value = 1

@@ -345,8 +345,7 @@ DBERR:
     'コントロール　to　フォーム
     '-----------------------------------------------------------------------
     Private Sub ctof()
-        ' Same as ftoc: a failing field does not stop the remaining copies before Update.
-        On Error Resume Next
+        ' Unlike ftoc, a failing field goes to the caller, which rolls the save back.
         '------------------------------------------------------------------------------------------
         Call frm_ctof(datKG, Pkey.Controls)
         '------------------------------------------------------------------------------------------

@@ -71,18 +71,20 @@ Public Class frmPrtSelect
         ' Pads to five digits, e.g. 120 becomes "00120".
         xxpos.Text = Format(xsuu, "00000")
         xypos.Text = Format(ysuu, "00000")
-		xscale.Text = Format(scalesuu, "00000")
+		xscale.Text = Format(scalesuu, "000")
 		' Reset so that only F12 (cmdSelect_Click) makes the result 1; every other way out returns
 		' 0.
 		rtnkbn = 0
-		' ShowDialog returns once the form is hidden by cmdClose_click, so the values below are
-		' read back whether the user confirmed or cancelled.
+		' ShowDialog returns once cmdClose_click ends the dialog; the values below are read back
+		' only when the user confirmed.
 		Me.ShowDialog()
         '戻り値 
-        prtname = xprt.Text
-        xsuu = suu_set(xxpos.Text)
-        ysuu = suu_set(xypos.Text)
-        scalesuu = suu_set(xscale.Text)
+        If rtnkbn = 1 Then
+            prtname = xprt.Text
+            xsuu = suu_set(xxpos.Text)
+            ysuu = suu_set(xypos.Text)
+            scalesuu = suu_set(xscale.Text)
+        End If
         prt_job = rtnkbn
         Me.Close()
         Me.Dispose()

@@ -317,8 +317,8 @@ ErrorHandler:
     'ListViewの内容をテキストデータ化する。 2009/04/30
     Public Sub ListView_To_Text(ByRef xlist As System.Windows.Forms.ListView)
 
-        ' Any error, such as a row with fewer subitems than columns, ends the export without a
-        ' message.
+        ' Any error, such as a row with fewer subitems than columns, ends the export: the file is
+        ' closed and the error is shown.
         On Error GoTo ErrorHandler
 
         Dim SaveFileDialog1 As New System.Windows.Forms.SaveFileDialog
@@ -387,8 +387,11 @@ ErrorHandler:
                 MsgBox("(" & .FileName & ")" & "の保存が終了しました", , "汎用データ保存処理")
             End If
         End With
+        Exit Sub
 
 ErrorHandler:
+        If Not swTEXT Is Nothing Then swTEXT.Close()
+        MsgBox(Err.Description & "/保存できませんでした", , "汎用データ保存処理")
 
     End Sub
 End Module

@@ -49,8 +49,7 @@ Module modProg
         data_Connection.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & LCase(Application.StartupPath) & "\LORROTEC-ELVIBEX.mdb" & ";Persist Security Info=True;Jet OLEDB:Database Password=<DB_PASSWORD>"
         data_Connection.Open()
 
-        ' From here an error closes the connection, shows the message and resumes at the statement
-        ' after the one that failed.
+        ' From here an error closes the connection, shows the message and ends.
         On Error GoTo err_Main2
         Application.Run(frmRfInp)
 
@@ -63,7 +62,7 @@ err_Main:
 err_Main2:
         data_Connection.Close()
         MsgBox(Err.Description)
-        Resume Next
+        Exit Sub
     End Sub
 
     ''' <summary>
@@ -288,8 +287,8 @@ err_ado_set:
     ''' <summary>
     ''' Reads soc as hours with minutes in the first two decimal places and returns decimal hours to
     ''' keta places: 1.30 with keta 2 gives 1.5. CInt rounds halves to even, so 0.15 (15 minutes)
-    ''' with keta 1 gives 0.2, not 0.3. keta 0 or less keeps whole hours only, and keta must stay
-    ''' below 10 so that 10 to the keta fits in an Integer.
+    ''' with keta 1 gives 0.2, not 0.3, and 0.57 carries to 1. keta 0 or less rounds to whole hours,
+    ''' and keta must stay below 10 so that 10 to the keta fits in an Integer.
     ''' </summary>
     Public Function time60to10(ByRef soc As Double, ByRef keta As Short) As Double
         Dim ctr1 As Short
@@ -302,13 +301,13 @@ err_ado_set:
             kk = kk * 10
         Next
 
-        ddmei = Fix(soc * 100 Mod 100)
+        ddmei = Fix(System.Math.Round(soc * 100, 10) Mod 100)
         If ddmei <> 0 Then
             ddans = ddmei / 60
         Else
             ddans = 0
         End If
-        ddriji = CInt(ddans * kk) Mod kk
+        ddriji = CInt(ddans * kk)
         time60to10 = ddsyou + ddriji / kk
     End Function
 
@@ -601,14 +600,12 @@ ERR_suu_set:
 
     ''' <summary>
     ''' Copies control values into the same-named fields of the current record. It only sets values;
-    ''' the caller must Update or cancel datDT. Errors are skipped per control, so a control with no
-    ''' matching field is ignored.
+    ''' the caller must Update or cancel datDT. An error, such as a control with no matching field or
+    ''' a value that its field rejects, goes to the caller.
     ''' </summary>
     Public Sub frm_ctof(ByRef datDT As Recordset, ByRef Pdata As System.Windows.Forms.Control.ControlCollection)
         Dim ctr1 As Short
         Dim TypeName As String
-
-        On Error Resume Next
 
         For ctr1 = 1 To Pdata.Count
             TypeName = Pdata.Item(ctr1 - 1).GetType.Name
@@ -653,8 +650,6 @@ ERR_suu_set:
     Public Sub panel_ctof(ByRef datDT As Recordset, ByRef Pdata As System.Windows.Forms.Panel)
         Dim ctr1 As Short
         Dim TypeName As String
-
-        On Error Resume Next
 
         For ctr1 = 1 To Pdata.Controls.Count
             TypeName = Pdata.Controls.Item(ctr1 - 1).GetType.Name

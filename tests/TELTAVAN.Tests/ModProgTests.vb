@@ -14,7 +14,7 @@ Public Class ModProgTests
 
     <Fact>
     Public Sub TimeCalculations()
-        Assert.Equal({1.5, 0.2}, {time60to10(1.3, 2), time60to10(0.15, 1)})
+        Assert.Equal({1.5, 0.2, 2.0, 1.25}, {time60to10(1.3, 2), time60to10(0.15, 1), time60to10(1.57, 1), time60to10(1.15, 2)})
         Assert.Equal(90, time_min(130))
         Assert.Equal({215, 2415}, {time_add(130, 45), time_add(2330, 45)})
         Assert.Equal({745, -785}, {time_sub(930, 1715), time_sub(1715, 930)})
@@ -42,7 +42,8 @@ Public Class ModProgTests
     End Sub
 
     ' frm_clr clears panels and tab pages recursively but not a GroupBox; frm_ctof and frm_ftoc
-    ' copy controls and fields of the same name, through the ExTextBox format.
+    ' copy controls and fields of the same name, through the ExTextBox format. A control that
+    ' frm_ctof cannot copy, here one with no field, raises the error to its caller.
     <Fact>
     Public Sub FormAndRecordCopies()
         OnUi(Sub()
@@ -58,7 +59,7 @@ Public Class ModProgTests
             Dim rs As ADODB.Recordset = Nothing
             ado_open(rs, "KG", 2, 3)
             rs.AddNew()
-            frm_ctof(rs, top.Controls)
+            Assert.Throws(Of IndexOutOfRangeException)(Sub() frm_ctof(rs, top.Controls))
             rs.Update()
             ado_close(rs)
             frm_clr(top.Controls)
@@ -97,6 +98,7 @@ Public Class ModProgTests
 
     ' ListView_To_Text writes the column titles and the rows, tab-separated, in code page 932, to
     ' the file chosen in the save dialog; a list with MultiSelect on gives only its checked rows.
+    ' A row that lacks a column ends the export with a message, and what was written is closed.
     <Fact>
     Public Sub ListViewExportsTabSeparatedText()
         OnUi(Sub()
@@ -108,14 +110,21 @@ Public Class ModProgTests
             list.Items.Add("0000002").SubItems.Add("工事B")
             list.Items(1).Checked = True
             Dim messages As New List(Of String)
-            Answer(Sub(f)
-                       f.Controls.OfType(Of ComboBox)().First(Function(c) c.Text = "*.TXT").Text = file
-                       f.Controls.OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()
-                   End Sub, Read(messages))
+            Dim save As Action(Of Form) = Sub(f)
+                                              f.Controls.OfType(Of ComboBox)().First(Function(c) c.Text = "*.TXT").Text = file
+                                              f.Controls.OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()
+                                          End Sub
+            Answer(save, Read(messages))
             ListView_To_Text(list)
-            Assert.Equal({"コード" & vbTab & "工事名", "0000002" & vbTab & "工事B"},
-                         IO.File.ReadAllLines(file, Text.Encoding.GetEncoding(932)))
+            Dim written As String() = {"コード" & vbTab & "工事名", "0000002" & vbTab & "工事B"}
+            Assert.Equal(written, IO.File.ReadAllLines(file, Text.Encoding.GetEncoding(932)))
             Assert.Contains("(" & file & ")の保存が終了しました", messages)
+            list.Items.Add("0000003").Checked = True
+            file = IO.Path.ChangeExtension(file, ".2.TXT")
+            Answer(save, Read(messages))
+            ListView_To_Text(list)
+            Assert.Equal(written, IO.File.ReadAllLines(file, Text.Encoding.GetEncoding(932)))
+            Assert.EndsWith("/保存できませんでした", messages.Last())
              End Sub)
     End Sub
 End Class

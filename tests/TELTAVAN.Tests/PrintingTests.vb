@@ -179,6 +179,21 @@ Public Class PrintingTests
             Assert.Equal({menu, menu, "0000005-0000009 TrueFalse"}, seen)
              End Sub)
     End Sub
+    ' Edits in frmPrtSelect closed with F1 do not reach the caller's values.
+    <Fact>
+    Public Sub CancelledPrinterSelectionKeepsTheValues()
+        OnUi(Sub()
+            Dim name As String = "PRN0", x As Integer = 1, y As Integer = 2, scale As Integer = 100
+            Answer(Sub(p)
+                       Dim s = CType(p, frmPrtSelect)
+                       s.xprt.Text = "PRN1"
+                       s.xxpos.Text = "50"
+                       Press(s.xxpos, Keys.F1)
+                   End Sub)
+            Assert.Equal(0, New frmPrtSelect().prt_job(name, x, y, scale))
+            Assert.Equal("PRN0 1 2 100", name & " " & x & " " & y & " " & scale)
+             End Sub)
+    End Sub
     ' The blank form for hand entry prints one sheet per checked copy, with empty date fields.
     <Fact>
     Public Sub BlankFormPrintsOneSheetPerCopy()
