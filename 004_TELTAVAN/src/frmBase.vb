@@ -4,7 +4,7 @@ Public Class frmBase
 
         ' Matches the exact runtime type name, so a derived control with another class name gets
         ' no key navigation.
-        Select Case ActiveControl.GetType().Name    'コントロール名取得 """""で比較はうまくいかない事がある
+        Select Case ActiveControl?.GetType().Name    'コントロール名取得 """""で比較はうまくいかない事がある
             Case "ListBox", "CheckedListBox", "ComboBox", "ListView", "MonthCalendar"
                 If e.KeyCode = Keys.Enter Then
                     Call SelectNextControl(ActiveControl, True, True, True, True)

@@ -253,7 +253,13 @@ Public Class frmKgWin
     Private Sub cmdSarch_Click()
         ' The search starts from code 0, but the typed job number still limits the range.
         Call ado_open_job(">=", 0)
-        If ado_movefirst(datDT) = 0 Then Call win_next()
+        If ado_movefirst(datDT) = 0 Then
+            Call win_next()
+        Else
+            ' Nothing matches: the previous list is not left to be chosen from.
+            xlist.Items.Clear()
+            Call ado_close(datDT)
+        End If
     End Sub
 
     Private Sub cmdSelect_Click()
@@ -286,7 +292,7 @@ Public Class frmKgWin
     Private Sub xCmdBtn1_Click()
         If datamax <> 0 Then
             Call ado_open_job("<", datacd(0))
-            If ado_movelast(datDT) = 0 Then Call win_back()
+            If ado_movelast(datDT) = 0 Then Call win_back() Else Call ado_close(datDT)
         End If
         xlist.Focus()
     End Sub

@@ -755,15 +755,15 @@ Err_get1:
 
         If String.IsNullOrEmpty(cliptext) Then Return
 
-        ' CRLF is folded to LF so the text splits into one element per line. For example,
-        ' "a<TAB>b<CRLF>c<CRLF>" splits to "a<TAB>b", "c" and "".
+        ' CRLF is folded to LF and trailing line breaks are trimmed, so the text splits into one
+        ' element per line. For example, "a<TAB>b<CRLF>c<CRLF><CRLF>" splits to "a<TAB>b" and "c".
         cliptext = cliptext.Replace(vbCrLf, vbLf)
 
-        cliptext.TrimEnd(CChar(vbLf))
+        cliptext = cliptext.TrimEnd(CChar(vbLf))
         cliptxt = cliptext.Split(CChar(vbLf))
         row_count = CShort(cliptxt.Length)
 
-        ' A trailing line break leaves an empty last element; it is not counted as a row.
+        ' An empty last element, as from text of line breaks only, is not counted as a row.
         If cliptxt(row_count - 1).Length < 1 Then
             row_count = row_count - 1
         End If

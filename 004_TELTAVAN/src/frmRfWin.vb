@@ -340,6 +340,10 @@ Public Class frmRfWin
 
         If ado_movefirst(datDT) = 0 Then
             Call win_next()
+        Else
+            ' Nothing matches: the previous list is not left to be chosen from.
+            xlist.Items.Clear()
+            Call ado_close(datDT)
         End If
 
     End Sub
@@ -394,6 +398,8 @@ Public Class frmRfWin
             Call ado_open_job("<", datasime(0), datakgcd(0))
             If ado_movelast(datDT) = 0 Then
                 Call win_back()
+            Else
+                Call ado_close(datDT)
             End If
         End If
 

@@ -761,6 +761,7 @@ run_err:
     If blnJiv Then
       JivCtr.Abort()
     End If
+    Call ado_close(datRF)
     On Error GoTo 0
 
   End Function
