@@ -6,20 +6,16 @@ Imports Mono.Data.Sqlite
 Namespace ADODB
 
     Public Enum CursorLocationEnum
-        adUseServer = 2
         adUseClient = 3
     End Enum
 
     Public Enum CursorTypeEnum
-        adOpenForwardOnly = 0
-        adOpenKeyset = 1
         adOpenDynamic = 2
         adOpenStatic = 3
     End Enum
 
     Public Enum LockTypeEnum
         adLockReadOnly = 1
-        adLockPessimistic = 2
         adLockOptimistic = 3
     End Enum
 
@@ -49,13 +45,6 @@ Namespace ADODB
         adVarWChar = 202
         adLongVarWChar = 203
     End Enum
-
-    ' The enum members that code names without their enum, as in the ADO type library.
-    Public Module Constants
-        Public Const adUseClient As Integer = CursorLocationEnum.adUseClient
-        Public Const adOpenKeyset As Integer = CursorTypeEnum.adOpenKeyset
-        Public Const adLockOptimistic As Integer = LockTypeEnum.adLockOptimistic
-    End Module
 
     Public Class Connection
         Private _db As SqliteConnection

@@ -140,7 +140,7 @@ Public Class frmCfMnt
         Call crt_clr()
 
         '-共通ファイルオープン---------------------------------------
-        If cf_select(datCF, 2, 3, 1) = 0 Then
+        If cf_select(datCF, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic, 1) = 0 Then
             Call ftoc()
             jobtype = 1
             Call jobtype_set()
@@ -185,7 +185,7 @@ Public Class frmCfMnt
 		On Error GoTo err_Renamed
 
 		data_Connection.BeginTrans()
-		Call ado_open(datCF, "delete from CF where CF_CD=1", 2, 3)
+		Call ado_open(datCF, "delete from CF where CF_CD=1", CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
 		Call ado_close(datCF)
 		data_Connection.CommitTrans()
 
@@ -210,7 +210,7 @@ err_Renamed:
 		data_Connection.BeginTrans()
 		' cf_select returns 0 when the CF_CD=1 record exists, so this edits that row; any other
 		' result appends a new one inside the same transaction.
-		If cf_select(datCF, 2, 3, 1) <> 0 Then datCF.AddNew()
+		If cf_select(datCF, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic, 1) <> 0 Then datCF.AddNew()
 		Call ctof()
 		datCF.Update()
 		Call ado_close(datCF)

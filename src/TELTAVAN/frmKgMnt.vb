@@ -173,7 +173,7 @@ Public Class frmKgMnt
         ' The code is padded to 7 digits, e.g. "42" becomes 0000042. TOP 1 with KG_CD below it in
         ' descending order returns the nearest lower code. If there is none, the screen is left
         ' unchanged.
-        Call ado_open(datKG, "select TOP 1 * from KG where KG_CD<" & Format(suu_set(KG_CD.Text), "0000000") & " ORDER BY KG_CD DESC", adUseClient, adOpenKeyset)
+        Call ado_open(datKG, "select TOP 1 * from KG where KG_CD<" & Format(suu_set(KG_CD.Text), "0000000") & " ORDER BY KG_CD DESC", CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockReadOnly)
         If ado_movefirst(datKG) = 0 Then
             Call ftoc()
             KG_NM.Focus()
@@ -195,7 +195,7 @@ DBERR:
 
         ' This mirrors the previous-record query: the nearest code above the current one, in
         ' ascending order.
-        Call ado_open(datKG, "select TOP 1 * from KG where KG_CD>" & Format(suu_set(KG_CD.Text), "0000000") & " ORDER BY KG_CD ASC", adUseClient, adOpenKeyset)
+        Call ado_open(datKG, "select TOP 1 * from KG where KG_CD>" & Format(suu_set(KG_CD.Text), "0000000") & " ORDER BY KG_CD ASC", CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockReadOnly)
         If ado_movefirst(datKG) = 0 Then
             Call ftoc()
             KG_NM.Focus()
@@ -236,7 +236,7 @@ DBERR:
         Dim i As Short
         On Error GoTo DBERR
 
-        i = kg_select(datKG, 2, 1, cd)
+        i = kg_select(datKG, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockReadOnly, cd)
         Select Case i
             Case 0 'レコードあり
                 Call crt_clr()
@@ -275,7 +275,7 @@ DBERR:
         ' The delete runs in a transaction. On failure the recordset is closed first and then the
         ' transaction is rolled back.
         data_Connection.BeginTrans()
-        Call ado_open(datKG, "delete from KG where KG_CD=" & Format(suu_set(KG_CD.Text), "0000000"), 2, adLockOptimistic)
+        Call ado_open(datKG, "delete from KG where KG_CD=" & Format(suu_set(KG_CD.Text), "0000000"), CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
         Call ado_close(datKG)
         data_Connection.CommitTrans()
         Call crt_clr()
@@ -301,7 +301,7 @@ DBERR:
         ' kg_select returns 0 when the record exists, so the loaded row is edited in place. Any
         ' other return value, such as 9 for no match, adds a new row before the fields are copied
         ' in.
-        If kg_select(datKG, 2, 3, suu_set(KG_CD.Text)) Then
+        If kg_select(datKG, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic, suu_set(KG_CD.Text)) Then
             datKG.AddNew()
         End If
         Call ctof()

@@ -241,7 +241,7 @@ Public Class frmRfInp
               " and (RF_KG_CD<" + Format(suu_set(xkgcd.Text), "0000000") + ")" + _
               " ORDER BY RF_KG_CD DESC"
 
-        Call ado_open(datRF, sql, 3, 1)                      '読込
+        Call ado_open(datRF, sql, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockReadOnly)                      '読込
         If ado_movefirst(datRF) = 0 Then
             ' This gives the nearest lower job code in the same month. If there is none, nothing
             ' changes.
@@ -273,7 +273,7 @@ cmdPrevious_Click_Err:
               " and (RF_KG_CD>" + Format(suu_set(Me.xkgcd.Text), "0000000") + ")" + _
               " ORDER BY RF_KG_CD ASC"
 
-        Call ado_open(datRF, sql, 3, 1)         '読込
+        Call ado_open(datRF, sql, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockReadOnly)         '読込
         If ado_movefirst(datRF) = 0 Then            '請求書ﾃﾞｰﾀが有るので次伝票のデータを表示する
             ' This gives the nearest higher job code in the same month. If there is none, the
             ' screen is left as is.
@@ -320,7 +320,7 @@ cmdNext_Click_Err:
         ' A result of 0 means rows were found: they are loaded and the form switches to modify
         ' mode. A result of 9 means nothing was found: the form is cleared, the name comes from
         ' the job master, and new mode is set.
-        Select Case rf_select(datRF, 3, 1, sime, kgcd)
+        Select Case rf_select(datRF, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockReadOnly, sime, kgcd)
             Case 0
                 ' crt_clr resets jobtype to 0 and locks Pdata, so the mode and panel states must
                 ' be set after it.
@@ -368,7 +368,7 @@ rec_set_err:
         '------------------------------------
         sql = "delete from RF where RF_SIME=" + Format(Me.xsime.Value, "yyyyMM") + _
               " and RF_KG_CD=" + Format(suu_set(Me.xkgcd.Text), "0000000")
-        Call ado_open(datRF, sql, 2, 3)                      '更新
+        Call ado_open(datRF, sql, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)                      '更新
         Call ado_close(datRF)
         Call data_Connection.CommitTrans()          'トランザクションの終了
         '------------------------------------
@@ -424,10 +424,10 @@ cmdDelete_Err:
         '---------------------------------------------
         sql = "delete from RF where RF_SIME=" + Format(Me.xsime.Value, "yyyyMM") + _
               " and RF_KG_CD=" + Format(suu_set(Me.xkgcd.Text), "0000000")
-        Call ado_open(datRF, sql, 2, 3)                     '更新
+        Call ado_open(datRF, sql, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)                     '更新
         Call ado_close(datRF)
 
-        Call ado_open(datRF, "RF", 2, 3)                    '更新
+        Call ado_open(datRF, "RF", CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)                    '更新
 
         skip = 0
         For pos = 0 To Me.xrf.Rows.Count - 1
@@ -468,7 +468,7 @@ cmdDelete_Err:
 
         ' A KG record with this code and name is added only when kg_select returns nonzero. It is
         ' inside the same transaction, so it rolls back together with the RF rows.
-        If kg_select(datKG, 2, 3, suu_set(Me.xkgcd.Text)) <> 0 Then           '工事№マスター更新
+        If kg_select(datKG, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic, suu_set(Me.xkgcd.Text)) <> 0 Then           '工事№マスター更新
             Call datKG.AddNew()                                       '更新追加
             datKG.Fields("KG_CD").Value = suu_set(Me.xkgcd.Text)
             datKG.Fields("KG_NM").Value = Me.xkgnm.Text

@@ -168,7 +168,7 @@ Public Class frmSkPrt
     '   IGtbl初期化
     For i = 0 To 1
       '   get data
-      If cf_select(datCF, 2%, 1%, i) = 0 Then
+      If cf_select(datCF, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockReadOnly, i) = 0 Then
         IGtbl(i, 0) = ado_set(datCF, "CF_NM")
         IGtbl(i, 1) = ado_set(datCF, "CF_POST")
         IGtbl(i, 2) = ado_set(datCF, "CF_ADR1")
@@ -208,7 +208,7 @@ Public Class frmSkPrt
     MC_OUTFILE = LCase(My.Application.Info.DirectoryPath) & "\" & Me.Name & ".rdf"
     MC_PDFFILE = LCase(My.Application.Info.DirectoryPath) & "\" & Me.Name & ".pdf"
     '   最終印刷情報取得
-    If krprt_ado_select(datPRT, 2%, 1%, SQL_USER_NAME, Me.Name) = 0 Then
+    If krprt_ado_select(datPRT, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockReadOnly, SQL_USER_NAME, Me.Name) = 0 Then
       prt_name = ado_set(datPRT, "NM")
       prt_xpos = ado_set(datPRT, "XPOS")
       prt_ypos = ado_set(datPRT, "YPOS")
@@ -272,7 +272,7 @@ Public Class frmSkPrt
     data_Connection.BeginTrans()
     ' A result of 0 means this user's row for this form already exists and is updated in place.
     ' Otherwise a new row is added, so there is one row per user and form name.
-    Select Case krprt_ado_select(datPRT, 2%, 3%, SQL_USER_NAME, Me.Name)
+    Select Case krprt_ado_select(datPRT, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic, SQL_USER_NAME, Me.Name)
       Case 0
       Case Else
         datPRT.AddNew()
@@ -596,7 +596,7 @@ run_err:
     ' month.
     w_sql = w_sql & " where RF_SEQ=1 and RF_SIME=" & Format(xsime.Value, "yyyyMM") & " and RF_KG_CD>=" & Format(suu_set(xcd1.Text), "0000000") & " and RF_KG_CD<=" & Format(suu_set(xcd2.Text), "0000000")
     w_sql = w_sql & " ORDER BY RF_KG_CD ASC"
-    Call ado_open(datRF, w_sql, 3%, 1%)
+    Call ado_open(datRF, w_sql, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockReadOnly)
     print_page_cnt = 0
     ' Copy types 0 and 1 read only the RF_SEQ = 1 rows, one line per site. The recordset is
     ' rewound for each checked copy, so the same rows print once per copy.
@@ -651,7 +651,7 @@ run_err:
     w_sql = "select * from RF"
     w_sql = w_sql & " where RF_SIME=" & Format(xsime.Value, "yyyyMM") & " and RF_KG_CD>=" & Format(suu_set(xcd1.Text), "0000000") & " and RF_KG_CD<=" & Format(suu_set(xcd2.Text), "0000000")
     w_sql = w_sql & " ORDER BY RF_KG_CD ASC,RF_SEQ ASC"
-    Call ado_open(datRF, w_sql, 3%, 1%)
+    Call ado_open(datRF, w_sql, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockReadOnly)
     print_page_cnt = 2
     Do While print_page_cnt <= 4
       If (print_page_cnt = 2 And xkb3.Checked = True) Or _

@@ -4,10 +4,9 @@ Module modFile
                                   ByRef formname As String, ByRef xpos As Single, ByRef ypos As Single, ByRef xlen As Single, ByRef ylen As Single)
 
         'レコードの検索 2009/04/06
-        If krfrm_ado_select(dDT, 3, 1, username, formname) <> 9 Then
+        If krfrm_ado_select(dDT, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockReadOnly, username, formname) <> 9 Then
 
-            ' Reached only when a KRFRM row exists for this user and form; cursor 3 and lock 1 are
-            ' ADO static and read-only.
+            ' Reached only when a KRFRM row exists for this user and form.
             xpos = ado_set(dDT, "XPOS")
             ypos = ado_set(dDT, "YPOS")
 
@@ -41,12 +40,11 @@ Module modFile
                                    ByRef formname As String, ByRef xpos As Single, ByRef ypos As Single, ByRef xlen As Single, ByRef ylen As Single)
 
         'レコードの検索 2009/04/06
-        If krfrm_ado_select(dDT, 2, 3, username, formname) = 9 Then dDT.AddNew()
+        If krfrm_ado_select(dDT, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic, username, formname) = 9 Then dDT.AddNew()
 
         'レコードのUpadate 2009/04/06
         dDT.Fields("USR").Value = username
-        ' Cursor 2 and lock 3 are ADO dynamic and optimistic. With no matching row a new one is
-        ' added; otherwise the first match is overwritten.
+        ' With no matching row a new one is added; otherwise the first match is overwritten.
         dDT.Fields("CD").Value = formname
 
         dDT.Fields("XPOS").Value = xpos
@@ -273,7 +271,7 @@ ErrorHandler:
 
         'レコードの検索 2009/04/02
         ret = ""
-        If kg_select(dDT, 2, 1, cd) = 0 Then ret = ado_set(dDT, "KG_NM")
+        If kg_select(dDT, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockReadOnly, cd) = 0 Then ret = ado_set(dDT, "KG_NM")
 
         'ADOコネクションのクローズ 2009/03/30
         ado_close(dDT)
