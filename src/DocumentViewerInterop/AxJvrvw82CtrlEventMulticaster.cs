@@ -7,7 +7,7 @@ namespace DocumentViewerInterop
     /// <summary>
     /// COM sees only the event interface, not a generated class interface.
     /// </summary>
-    [System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.None)] // Event Hadler
+    [ClassInterface(ClassInterfaceType.None)]
     public class AxJvrvw82CtrlEventMulticaster : Jvrvw82Lib.IJvrvw82CtrlEvents
     {
         private DocumentViewerControl parent;
@@ -19,9 +19,8 @@ namespace DocumentViewerInterop
         
         public virtual void Change()
         {
-            System.EventArgs e = new System.EventArgs();
             // Passes the wrapper as sender so form handlers see the control, not this sink.
-            this.parent.RaiseOnChange(this.parent, e);
+            this.parent.RaiseOnChange(this.parent, new System.EventArgs());
         }
     }
 }

@@ -10,10 +10,8 @@ namespace Jvrvw82Lib
 		private System.Runtime.InteropServices.ComTypes.IConnectionPoint m_ConnectionPoint;
 		private void  Init()
 		{
-			System.Runtime.InteropServices.ComTypes.IConnectionPoint tempConnectionPoint = null;
-			System.Guid tempGuid = new System.Guid(new byte[]{(byte) 241, (byte) 222, (byte) 63, (byte) 130, (byte) 30, (byte) 235, (byte) 227, (byte) 70, (byte) 155, (byte) 216, (byte) 83, (byte) 171, (byte) 2, (byte) 67, (byte) 101, (byte) 109});
-			m_ConnectionPointContainer.FindConnectionPoint(ref tempGuid, out tempConnectionPoint);
-			m_ConnectionPoint = tempConnectionPoint;
+			System.Guid eventsGuid = typeof(Jvrvw82Lib.IJvrvw82CtrlEvents).GUID;
+			m_ConnectionPointContainer.FindConnectionPoint(ref eventsGuid, out m_ConnectionPoint);
 			m_aEventSinkHelpers = new System.Collections.ArrayList();
 		}
 		public  void  add_Change(Jvrvw82Lib.IJvrvw82CtrlEvents_ChangeEventHandler handler)
@@ -26,13 +24,11 @@ namespace Jvrvw82Lib
 				if (m_ConnectionPoint == null)
 					Init();
 				
-				Jvrvw82Lib.IJvrvw82CtrlEvents_SinkHelper tempSinkHelper = new Jvrvw82Lib.IJvrvw82CtrlEvents_SinkHelper();
-				int tempCookie;
-				m_ConnectionPoint.Advise(tempSinkHelper, out tempCookie);
+				Jvrvw82Lib.IJvrvw82CtrlEvents_SinkHelper sinkHelper = new Jvrvw82Lib.IJvrvw82CtrlEvents_SinkHelper();
 				// The cookie from Advise is kept so remove can Unadvise this exact sink.
-				tempSinkHelper.m_dwCookie = tempCookie;
-				tempSinkHelper.m_ChangeDelegate = handler;
-				m_aEventSinkHelpers.Add(tempSinkHelper);
+				m_ConnectionPoint.Advise(sinkHelper, out sinkHelper.m_dwCookie);
+				sinkHelper.m_ChangeDelegate = handler;
+				m_aEventSinkHelpers.Add(sinkHelper);
 			}
 			finally
 			{
@@ -51,13 +47,13 @@ namespace Jvrvw82Lib
 					int cnt = m_aEventSinkHelpers.Count;
 					for (int i = 0; i < cnt; i++)
 					{
-						Jvrvw82Lib.IJvrvw82CtrlEvents_SinkHelper tempSinkHelper = (Jvrvw82Lib.IJvrvw82CtrlEvents_SinkHelper) m_aEventSinkHelpers[i];
+						Jvrvw82Lib.IJvrvw82CtrlEvents_SinkHelper sinkHelper = (Jvrvw82Lib.IJvrvw82CtrlEvents_SinkHelper) m_aEventSinkHelpers[i];
 						// Only the first matching helper is removed, so a handler added twice
 						// needs two removes.
-						if (tempSinkHelper.m_ChangeDelegate != null && tempSinkHelper.m_ChangeDelegate.Equals(handler))
+						if (sinkHelper.m_ChangeDelegate != null && sinkHelper.m_ChangeDelegate.Equals(handler))
 						{
 							m_aEventSinkHelpers.RemoveAt(i);
-							m_ConnectionPoint.Unadvise(tempSinkHelper.m_dwCookie);
+							m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
 							// cnt was read before RemoveAt, so 1 means this removal emptied the
 							// list; the connection is released and the next add runs Init again.
 							if (cnt == 1)
@@ -102,8 +98,8 @@ namespace Jvrvw82Lib
 			{
 				if (m_ConnectionPoint != null)
 				{
-					foreach (Jvrvw82Lib.IJvrvw82CtrlEvents_SinkHelper tempSinkHelper in m_aEventSinkHelpers)
-						m_ConnectionPoint.Unadvise(tempSinkHelper.m_dwCookie);
+					foreach (Jvrvw82Lib.IJvrvw82CtrlEvents_SinkHelper sinkHelper in m_aEventSinkHelpers)
+						m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
 					if (System.Runtime.InteropServices.Marshal.IsComObject(m_ConnectionPoint))
 						System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
 					m_ConnectionPoint = null;

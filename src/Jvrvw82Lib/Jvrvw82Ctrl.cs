@@ -8,9 +8,9 @@ namespace Jvrvw82Lib
     
     
     [ComImport()]
-    [TypeLibType(((short)(4096)))]
+    [TypeLibType(TypeLibTypeFlags.FDispatchable)]
     [Guid("823FDEF1-EB1E-46E3-9BD8-53AB0243656D")]
-    [InterfaceType(((short)(2)))]
+    [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     public interface IJvrvw82CtrlEvents
     {
         
@@ -52,7 +52,7 @@ namespace Jvrvw82Lib
         {
             // Change fires with no subscriber when the delegate is null, and the call is then
             // dropped instead of throwing.
-            if ((m_ChangeDelegate != null))
+            if (m_ChangeDelegate != null)
             {
                 m_ChangeDelegate();
             }
@@ -64,7 +64,7 @@ namespace Jvrvw82Lib
     
     [ComImport()]
     [Guid("1A273ACC-E191-4A19-A76C-D39055D782F5")]
-    [TypeLibType(((short)(4160)))]
+    [TypeLibType(TypeLibTypeFlags.FDispatchable | TypeLibTypeFlags.FDual)]
     public interface IJvrvw82Ctrl
     {
         
@@ -142,7 +142,7 @@ namespace Jvrvw82Lib
     /// members follows the DispIds of the interface.
     /// </summary>
     [ComImport()]
-    [TypeLibType(((short)(34)))]
+    [TypeLibType(TypeLibTypeFlags.FCanCreate | TypeLibTypeFlags.FControl)]
     [Guid("51E775B9-A9D3-4EB8-BF1E-1B12C3EE687C")]
     [ComSourceInterfaces("Jvrvw82Lib.IJvrvw82CtrlEvents\0\0")]
     [ClassInterface(ClassInterfaceType.None)]
