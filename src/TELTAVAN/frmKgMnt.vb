@@ -219,13 +219,13 @@ DBERR:
         key_no = suu_set(KG_CD.Text)
         ' The search window keeps its own position under the key Me.Name & ":KgWin". That position
         ' is written back whether or not a code was chosen.
-        Call krfrm_ado_pos_read(datFRM, SQL_USER_NAME, Me.Name & ":KgWin", w_top, w_left, w_width, w_height)
-        If frmKgWin.win_job(w_top, w_left, w_width, w_height, key_no) = 1 Then
+        Call krfrm_ado_pos_read(datFRM, SQL_USER_NAME, Me.Name & ":KgWin", w_left, w_top, w_width, w_height)
+        If frmKgWin.win_job(w_left, w_top, w_width, w_height, key_no) = 1 Then
             KG_CD.Text = Format(key_no, "0000000")
             Call rec_set(suu_set(KG_CD.Text))
             KG_NM.Focus()
         End If
-        Call krfrm_ado_pos_write(datFRM, SQL_USER_NAME, Me.Name & ":KgWin", w_top, w_left, w_width, w_height)
+        Call krfrm_ado_pos_write(datFRM, SQL_USER_NAME, Me.Name & ":KgWin", w_left, w_top, w_width, w_height)
 
     End Sub
 

@@ -152,18 +152,17 @@ Public Class frmSkPrt
   Private Sub frm_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
     '   pos 呼出し
     Dim i As Short
-    Dim w_pos As Single
-    Dim w_size As Single
-    Dim w_top As Single
     Dim w_left As Single
-    Call krfrm_ado_pos_read(datFRM, SQL_USER_NAME, Me.Name, w_pos, w_top, w_size, w_left)
+    Dim w_width As Single
+    Dim w_top As Single
+    Dim w_height As Single
+    Call krfrm_ado_pos_read(datFRM, SQL_USER_NAME, Me.Name, w_left, w_top, w_width, w_height)
     ' A saved position of 0,0 counts as no saved position and leaves the designer location.
-    If w_pos <> 0 Or w_top <> 0 Then
-      Me.Location = New Point(w_pos, w_top)
+    If w_left <> 0 Or w_top <> 0 Then
+      Me.Location = New Point(w_left, w_top)
     End If
-    If w_size <> 0 Or w_left <> 0 Then
-      ' The fourth value is the height saved by frm_FormClosed, so it is used as the height here.
-      Me.Size = New Point(w_size, w_left)
+    If w_width <> 0 Or w_height <> 0 Then
+      Me.Size = New Point(w_width, w_height)
     End If
     '   IGtbl初期化
     For i = 0 To 1
@@ -343,14 +342,14 @@ write_error:
     Else
       w_key = suu_set(xcd2.Text)
     End If
-    Dim w_pos As Single
-    Dim w_size As Single
-    Dim w_top As Single
     Dim w_left As Single
-    Call krfrm_ado_pos_read(datFRM, SQL_USER_NAME, Me.Name & ":KgWin", w_pos, w_top, w_size, w_left)
+    Dim w_width As Single
+    Dim w_top As Single
+    Dim w_height As Single
+    Call krfrm_ado_pos_read(datFRM, SQL_USER_NAME, Me.Name & ":KgWin", w_left, w_top, w_width, w_height)
     ' A result of 1 means a code was chosen and returned in w_key. The window position is saved
     ' under the ":KgWin" key whether or not a code was chosen.
-    If frmKgWin.win_job(w_pos, w_top, w_size, w_left, w_key) = 1 Then
+    If frmKgWin.win_job(w_left, w_top, w_width, w_height, w_key) = 1 Then
       If ipos = "xcd1" Then
         xcd1.Text = Format(w_key, "0000000")
         xcd2.Focus()
@@ -363,7 +362,7 @@ write_error:
       ' ipos.
       Me.Pdata.Controls(ipos).Focus()
     End If
-    Call krfrm_ado_pos_write(datFRM, SQL_USER_NAME, Me.Name & ":KgWin", w_pos, w_top, w_size, w_left)
+    Call krfrm_ado_pos_write(datFRM, SQL_USER_NAME, Me.Name & ":KgWin", w_left, w_top, w_width, w_height)
   End Sub
   Private Sub Pdata_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
     ipos = Me.ActiveControl.Name
@@ -772,24 +771,22 @@ run_err:
   '* 備考               無し
   '************************************************************************************************
   Private Sub preview_job()
-    Dim w_pos As Single
-    Dim w_size As Single
-    Dim w_top As Single
     Dim w_left As Single
+    Dim w_width As Single
+    Dim w_top As Single
+    Dim w_height As Single
 
-    w_pos = w_top = w_size = w_left = 0
-    Call krfrm_ado_pos_read(datFRM, SQL_USER_NAME, Me.Name & ":frmJivPre", w_pos, w_top, w_size, w_left)
+    Call krfrm_ado_pos_read(datFRM, SQL_USER_NAME, Me.Name & ":frmJivPre", w_left, w_top, w_width, w_height)
     ' The preview window position is stored under its own ":frmJivPre" key, separate from this
     ' form's position.
-    Call frmJiveView.jiv_preview(w_pos, w_top, w_size, w_left, MC_OUTFILE, Me.Text)
-    Call krfrm_ado_pos_write(datFRM, SQL_USER_NAME, Me.Name & ":frmJivPre", w_pos, w_top, w_size, w_left)
+    Call frmJiveView.jiv_preview(w_left, w_top, w_width, w_height, MC_OUTFILE, Me.Text)
+    Call krfrm_ado_pos_write(datFRM, SQL_USER_NAME, Me.Name & ":frmJivPre", w_left, w_top, w_width, w_height)
 
   End Sub
 
   Private Sub 白紙印刷ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 白紙印刷ToolStripMenuItem.Click
 
     '   ***  個別処理  ***
-    Dim w_dbl_hk(3) As Double
     Dim blnJiv As Boolean
     Dim w_key As String
 
