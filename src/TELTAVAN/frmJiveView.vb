@@ -92,14 +92,8 @@ Partial Public Class frmJiveView
 
     Private Sub frm_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 
-        Dim Cancel As Boolean = eventArgs.Cancel
-        Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
-
-        ' Closing from the title bar also records the geometry, and Cancel is written back
-        ' unchanged.
+        ' Closing from the title bar also records the geometry.
         Call cmdClose_click()
-
-        eventArgs.Cancel = Cancel
 
     End Sub
 
@@ -136,7 +130,7 @@ L0:
     End Sub
 
 
-    Private Sub frmJivPre_Resize(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Resize
+    Private Sub frm_Resize(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Resize
 
         ' Skipped while minimized so the viewer keeps its size for the restore.
         If Me.WindowState = FormWindowState.Minimized Then

@@ -14,10 +14,6 @@ Public Class frmKgWin
     Private datacd(2) As Long
     Private datamax As Short
     Private datDT As ADODB.Recordset
-    Private init_xpos As Single
-    Private init_ypos As Single
-    Private init_xlen As Single
-    Private init_ylen As Single
     Private base_xlen As Single
     Private base_xpos As Single
     Private base_ypos As Single
@@ -51,21 +47,8 @@ Public Class frmKgWin
     Private Sub ado_open_job(ByRef kb As String, ByRef cd As Long)
         Dim wcd As String
         Dim swcd As String
-        Dim mcd As String
-        Dim scd As String
         Dim cd1 As Long
         cd1 = suu_set(xtxt1.Text)
-        Select Case kb
-            Case ">="
-                scd = ">"
-                mcd = kb
-            Case "<="
-                scd = "<"
-                mcd = kb
-            Case Else
-                scd = kb
-                mcd = kb
-        End Select
 
         swcd = "(KG_NM)"
 
@@ -74,7 +57,7 @@ Public Class frmKgWin
 
         ' The typed job number is always the lower bound, so paging back never goes below it.
         wcd = wcd & " where (KG_CD>=" & Format(cd1, "0000000") & ")"
-        wcd = wcd & " and (KG_CD" & mcd & Format(cd, "0000000") & ")"
+        wcd = wcd & " and (KG_CD" & kb & Format(cd, "0000000") & ")"
 
         If xtxt2.Text <> "" Then
             ' Quotes are doubled so a quote typed in the keyword stays inside the LIKE literal.
@@ -112,8 +95,6 @@ Public Class frmKgWin
     End Sub
 
     Public Function win_job(ByRef xpos As Single, ByRef ypos As Single, ByRef xlen As Single, ByRef ylen As Single, ByRef cd As Long)
-        Dim c As Object
-
         ' A position or size of all zeros keeps the window's current placement.
         If xpos <> 0 Or ypos <> 0 Then
             Me.Location = New Point(xpos, ypos)
@@ -159,10 +140,9 @@ Public Class frmKgWin
         ypos = base_ypos
         xlen = base_xlen
         ylen = base_ylen
-        c = rtnkbn
+        win_job = rtnkbn
         Me.Close()
         Me.Dispose()
-        win_job = c
     End Function
 
     Private Sub win_next()
@@ -226,11 +206,8 @@ Public Class frmKgWin
     End Sub
 
     Private Sub list_titol()
-        Dim itm_no As Short
-
-        itm_no = Fix((xlist.Width - 120) / 1)
         xlist.Columns.Add("コード", 100, HorizontalAlignment.Right)
-        xlist.Columns.Add("工事名", xlist.Width - 120 - (itm_no * 0), HorizontalAlignment.Left)
+        xlist.Columns.Add("工事名", xlist.Width - 120, HorizontalAlignment.Left)
     End Sub
 
 
@@ -244,10 +221,7 @@ Public Class frmKgWin
     End Sub
 
     Private Sub frm_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
-        Dim Cancel As Boolean = eventArgs.Cancel
-        Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
         Call cmdClose_click()
-        eventArgs.Cancel = Cancel
     End Sub
 
     Private Sub cmdSarch_Click()
@@ -306,7 +280,7 @@ Public Class frmKgWin
         xlist.Focus()
     End Sub
 
-    Private Sub frmKmWin_Resize(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Resize
+    Private Sub frmWin_Resize(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Resize
         Dim i As Short
 
         i = Fix((xlist.Height - 13) / 16)
@@ -341,9 +315,7 @@ Public Class frmKgWin
     ''' The label text is put into the SQL as the connector, so it must stay "and" or "or".
     ''' </summary>
     Private Sub xnm_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles xnm2.Click, xnm3.Click, xnm4.Click, xnm5.Click, xnm6.Click
-        Dim wbuf As String
-        wbuf = CType(sender, Label).Text
-        Select Case wbuf
+        Select Case CType(sender, Label).Text
             Case "and"
                 CType(sender, Label).Text = "or"
             Case "or"

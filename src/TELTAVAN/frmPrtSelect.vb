@@ -101,12 +101,9 @@ Public Class frmPrtSelect
 
 	'フォームの×ボタンでのクローズを抑止
 	Private Sub frmWin_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
-		Dim Cancel As Boolean = eventArgs.Cancel
-		Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
 		' Closing with the window's X button only hides the form, so rtnkbn keeps its value and
 		' the call counts as cancelled.
 		Call cmdClose_click()
-		eventArgs.Cancel = Cancel
 	End Sub
 
 	Private Sub cmdSelect_Click()

@@ -8,13 +8,10 @@ Public Class frmRfWin
 
     Dim tblmax As Short
 
-    Dim datasime((3) - 1) As Long
-    Dim datakgcd((3) - 1) As Long
+    Dim datasime(2) As Long
+    Dim datakgcd(2) As Long
     Dim datamax As Short
     Dim datDT As ADODB.Recordset
-
-    Dim init_xpos, init_ypos As Single
-    Dim init_xlen, init_ylen As Single
 
     Dim base_xlen, base_xpos, base_ypos, base_ylen As Single
 
@@ -320,13 +317,8 @@ Public Class frmRfWin
     ' プロシージャ : frmWin_FormClosing
     '---------------------------------------------------------------------------------------
     Private Sub frmWin_FormClosing(eventSender As Object, eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
-        ' Cancel is written back unchanged, so the window's own close button also records the
-        ' bounds and ends the dialog.
-        Dim Cancel As Boolean = eventArgs.Cancel
-        Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
+        ' The window's own close button also records the bounds and ends the dialog.
         Call cmdClose_click()
-
-        eventArgs.Cancel = Cancel
     End Sub
 
     '---------------------------------------------------------------------------------------
@@ -369,9 +361,8 @@ Public Class frmRfWin
     ' プロシージャ : xtxt_KeyDown
     '---------------------------------------------------------------------------------------
     Private Sub xtxt_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles xtxt2.KeyDown
-        Dim KeyCode As Short = e.KeyCode
-        Select Case KeyCode
-            Case 13
+        Select Case e.KeyCode
+            Case Keys.Enter
                 Call cmdSarch_Click()
         End Select
     End Sub
@@ -462,15 +453,13 @@ Public Class frmRfWin
     '---------------------------------------------------------------------------------------
     Private Sub xlist_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles xlist.KeyDown
 
-        Dim KeyCode As Short = e.KeyCode
-        ' 13 is Enter, 37 is Left arrow and 39 is Right arrow.
-        Select Case KeyCode
-            Case 13
+        Select Case e.KeyCode
+            Case Keys.Enter
                 Call cmdSelect_Click()
-            Case 37
+            Case Keys.Left
                 Call xCmdBtn1_Click()
 
-            Case 39
+            Case Keys.Right
                 Call xCmdBtn2_Click()
         End Select
 
