@@ -327,8 +327,7 @@ Public NotInheritable Class ExTextBox
 
             Case EnumAvailableType.Int
                 ' Minusではない数値がMaxLength上限の桁数を超える場合の対象。
-                Dim dumVal As Double = ToDouble(nText)
-                nText = dumVal.ToString()
+                nText = ToDouble(nText).ToString()
                 If iMaxLength < nText.Length Then
                     If nText.Substring(0, 1) <> "-" Then
                         nText = nText.Substring(1)
@@ -353,7 +352,7 @@ Public NotInheritable Class ExTextBox
                 End If
 
             Case Else
-                Return CType(ToDouble(nText).ToString(nFormat), String)
+                Return ToDouble(nText).ToString(nFormat)
         End Select
     End Function
 

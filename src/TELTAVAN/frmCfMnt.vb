@@ -40,7 +40,7 @@ Public Class frmCfMnt
 
 	Private Sub Fnc_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles F1.Click, F3.Click, F4.Click, F5.Click, F6.Click, F7.Click, F8.Click, F9.Click, F10.Click, F11.Click, F12.Click, F2.Click
 		' Button names are "F1" to "F12", the same strings Keys.F1 to Keys.F12 give from ToString.
-		Fnc_Job(CType(sender, System.Object).Name)
+		Fnc_Job(sender.Name)
 	End Sub
 
 	Private Sub Fnc_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
@@ -182,7 +182,7 @@ Public Class frmCfMnt
 		End Select
 
 		'-共通登録--------------------------------------------------
-		On Error GoTo err_Renamed
+		On Error GoTo DBERR
 
 		data_Connection.BeginTrans()
 		Call ado_open(datCF, "delete from CF where CF_CD=1", CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
@@ -192,7 +192,7 @@ Public Class frmCfMnt
 		cmdClose_click()
 
 		Exit Sub
-err_Renamed:
+DBERR:
 		Call ado_close(datCF)
 		data_Connection.RollbackTrans()
 		MsgBox(Err.Description & "ロールバックされました/内容は変更されていません", MsgBoxStyle.OkOnly, "データ削除エラー")
@@ -205,7 +205,7 @@ err_Renamed:
 				Exit Sub
 		End Select
 		'-共通登録--------------------------------------------------
-		On Error GoTo err_Renamed
+		On Error GoTo DBERR
 
 		data_Connection.BeginTrans()
 		' cf_select returns 0 when the CF_CD=1 record exists, so this edits that row; any other
@@ -218,7 +218,7 @@ err_Renamed:
 		cmdClose_click()
 
 		Exit Sub
-err_Renamed:
+DBERR:
 		Call ado_close(datCF)
 		data_Connection.RollbackTrans()
 		MsgBox(Err.Description & "ロールバックされました/内容は変更されていません", MsgBoxStyle.OkOnly, "データ登録エラー")
@@ -241,7 +241,7 @@ err_Renamed:
 	End Sub
 
     Private Sub xdata_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
-        ipos = CType(eventSender, System.Object).Name
+        ipos = eventSender.Name
 
         ' Every focus change rebuilds the toolbar, leaving only F1 and F12 enabled.
         Call toolbar_clr()

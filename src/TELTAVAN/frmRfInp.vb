@@ -680,7 +680,7 @@ Err_gyo:
     'procedure  : gotfocus color set
     '   date    : 2003/05/22
     '======================================================================
-    Private Sub dgv_GetForus(ByVal sender As Object, ByVal e As System.EventArgs) Handles xrf.GotFocus
+    Private Sub dgv_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles xrf.GotFocus
         ' The red header marks that the grid has focus.
         sender.ColumnHeadersDefaultCellStyle.BackColor = Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Red)
     End Sub
@@ -688,7 +688,7 @@ Err_gyo:
     'procedure : lostfocus color set
     '   date   : 2007/06/14
     '======================================================================
-    Private Sub dgv_LostForus(ByVal sender As Object, ByVal e As System.EventArgs) Handles xrf.LostFocus
+    Private Sub dgv_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles xrf.LostFocus
         sender.ColumnHeadersDefaultCellStyle.BackColor = Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
     End Sub
 
