@@ -1,6 +1,5 @@
 Option Strict Off
 Option Explicit On
-Imports VB = Microsoft.VisualBasic
 Imports ADODB
 
 Public Class frmCfMnt
@@ -71,16 +70,16 @@ Public Class frmCfMnt
 	Private Sub fkey_clr(ByRef sno As Short, ByRef eno As Short)
 		Dim i As Short
 		For i = sno To eno
-			CType(Me.Controls("FNC").Controls("F" & CStr(i)), System.Windows.Forms.Button).Enabled = False
-			CType(Me.Controls("FNC").Controls("F" & CStr(i)), System.Windows.Forms.Button).Text = "(F" & CStr(i) & ")"
-			CType(Me.Controls("FNC").Controls("F" & CStr(i)), System.Windows.Forms.Button).ImageIndex = -1
+			CType(Me.Controls("FNC").Controls("F" & i), System.Windows.Forms.Button).Enabled = False
+			CType(Me.Controls("FNC").Controls("F" & i), System.Windows.Forms.Button).Text = "(F" & i & ")"
+			CType(Me.Controls("FNC").Controls("F" & i), System.Windows.Forms.Button).ImageIndex = -1
 		Next i
 	End Sub
 
 	Private Sub fkey_set(ByRef no As Short, ByRef titol As String, ByRef imageno As Short)
-		CType(Me.Controls("FNC").Controls("F" & CStr(no)), System.Windows.Forms.Button).Enabled = True
-		CType(Me.Controls("FNC").Controls("F" & CStr(no)), System.Windows.Forms.Button).Text = titol & vbLf & "(F" & CStr(no) & ")"
-		CType(Me.Controls("FNC").Controls("F" & CStr(no)), System.Windows.Forms.Button).ImageIndex = imageno
+		CType(Me.Controls("FNC").Controls("F" & no), System.Windows.Forms.Button).Enabled = True
+		CType(Me.Controls("FNC").Controls("F" & no), System.Windows.Forms.Button).Text = titol & vbLf & "(F" & no & ")"
+		CType(Me.Controls("FNC").Controls("F" & no), System.Windows.Forms.Button).ImageIndex = imageno
 	End Sub
 
 	Private Sub jobtype_set()

@@ -1,4 +1,3 @@
-Imports DocumentViewerInterop
 Partial Public Class frmJiveView
 
     Dim old_height As Integer

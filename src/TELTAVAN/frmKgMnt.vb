@@ -101,7 +101,7 @@ Public Class frmKgMnt
     End Sub
     Private Sub fkey_set(ByRef no As Short, ByRef titol As String, ByRef imageno As Short)
         CType(Controls("FNC").Controls("F" & no), Button).Enabled = True
-        CType(Controls("FNC").Controls("F" & no), Button).Text = titol & vbLf & "(F" & CStr(no) & ")"
+        CType(Controls("FNC").Controls("F" & no), Button).Text = titol & vbLf & "(F" & no & ")"
         CType(Controls("FNC").Controls("F" & no), Button).ImageIndex = imageno
     End Sub
 

@@ -1,4 +1,3 @@
-Imports VB = Microsoft.VisualBasic
 Public Class frmRfInp
     Dim ipos As String
     Dim mpos As Int16                           'kg_win position

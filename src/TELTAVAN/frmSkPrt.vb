@@ -1,5 +1,3 @@
-Imports VB = Microsoft.VisualBasic
-Imports System.Drawing.Printing
 Imports ADODB
 Public Class frmSkPrt
   Inherits frmBase
@@ -112,7 +110,7 @@ Public Class frmSkPrt
   '* 備考               なし
   '************************************************************************************************
   Private Sub toolbar_clr()
-    Call Me.fkey_clr(1%, 12%)
+    Call Me.fkey_clr(1, 12)
   End Sub
   '**********************************************************************
   '処理概要：コマンド定義処理
@@ -121,7 +119,7 @@ Public Class frmSkPrt
   Private Sub toolbar_set(ByRef no As Short, ByRef titol As String, ByRef imageno As Short, ByRef msg As String)
     ' Callers pass 1-based image numbers while ImageList indexes from 0, so 1 maps to ICO_END, 2
     ' to ICO_SRC and 3 to ICO_PRT.
-    Call Me.fkey_set(no, titol, imageno - 1%)
+    Call Me.fkey_set(no, titol, imageno - 1)
   End Sub
   '**********************************************************************
   '処理概要：コマンドボタンの表示/設定
@@ -130,10 +128,10 @@ Public Class frmSkPrt
   Private Sub fkey_clr(ByRef sno As Short, ByRef eno As Short)
     Dim i As Short
     For i = sno To eno
-      CType(Me.Controls("FNC").Controls("F" & CStr(i)), System.Windows.Forms.Button).Enabled = False
-      CType(Me.Controls("FNC").Controls("F" & CStr(i)), System.Windows.Forms.Button).Text = "(F" & CStr(i) & ")"
+      CType(Me.Controls("FNC").Controls("F" & i), System.Windows.Forms.Button).Enabled = False
+      CType(Me.Controls("FNC").Controls("F" & i), System.Windows.Forms.Button).Text = "(F" & i & ")"
       ' An ImageIndex of -1 removes the button image.
-      CType(Me.Controls("FNC").Controls("F" & CStr(i)), System.Windows.Forms.Button).ImageIndex = -1
+      CType(Me.Controls("FNC").Controls("F" & i), System.Windows.Forms.Button).ImageIndex = -1
     Next i
   End Sub
   '*****************************************************************************************
@@ -141,9 +139,9 @@ Public Class frmSkPrt
   '　処理説明：
   '*****************************************************************************************
   Private Sub fkey_set(ByRef no As Short, ByRef titol As String, ByRef imageno As Short)
-    CType(Me.Controls("FNC").Controls("F" & CStr(no)), System.Windows.Forms.Button).Enabled = True
-    CType(Me.Controls("FNC").Controls("F" & CStr(no)), System.Windows.Forms.Button).Text = titol & vbLf & "(F" & CStr(no) & ")"
-    CType(Me.Controls("FNC").Controls("F" & CStr(no)), System.Windows.Forms.Button).ImageIndex = imageno
+    CType(Me.Controls("FNC").Controls("F" & no), System.Windows.Forms.Button).Enabled = True
+    CType(Me.Controls("FNC").Controls("F" & no), System.Windows.Forms.Button).Text = titol & vbLf & "(F" & no & ")"
+    CType(Me.Controls("FNC").Controls("F" & no), System.Windows.Forms.Button).ImageIndex = imageno
   End Sub
   '**********************************************************************
   '処理概要：フォームロード時の処理
@@ -368,11 +366,11 @@ write_error:
     ipos = Me.ActiveControl.Name
     mpos = 0
     Call toolbar_clr()
-    Call toolbar_set(1%, "終了", 1%, Me.Text & "を終了します")
+    Call toolbar_set(1, "終了", 1, Me.Text & "を終了します")
     If ipos = "xcd1" Or ipos = "xcd2" Or ipos = "xptcd" Then
-      Call toolbar_set(4%, "検索", 2%, Me.Text & "の検索を実行します")
+      Call toolbar_set(4, "検索", 2, Me.Text & "の検索を実行します")
     End If
-    Call toolbar_set(12%, "実行", 3%, Me.Text & "を実行します")
+    Call toolbar_set(12, "実行", 3, Me.Text & "を実行します")
   End Sub
 
   Private Sub mnuPrinterSelect_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuPrinterSelect.Click
