@@ -429,20 +429,20 @@ Public NotInheritable Class ExTextBox
 
     ' 日付入力でスラッシュより前がない場合の処理を行う
     Private Shared Function GetFixedDate(ByVal nDate As String) As String
-        Dim iResource() As String
+        Dim iParts() As String
         Dim iYear As String = DateTime.Today.ToString("yyyy/MM/dd")
         iYear = iYear.Substring(0, 4)
-        iResource = nDate.Split(New Char() {"/"c})
-        Select Case iResource.Length
+        iParts = nDate.Split(New Char() {"/"c})
+        Select Case iParts.Length
             Case 2
                 ' Month/day input takes the current year plus a two-digit month and day, so
                 ' "3/7" becomes the current year followed by "0307".
-                nDate = iYear & iResource(0).PadLeft(2, "0"c) & iResource(1).PadLeft(2, "0"c)
+                nDate = iYear & iParts(0).PadLeft(2, "0"c) & iParts(1).PadLeft(2, "0"c)
             Case 3
                 ' The year part is completed to four digits from the front of the current
                 ' year, so a two-digit year takes the current century.
-                nDate = iYear.Substring(0, Math.Max(0, 4 - iResource(0).Length)) & iResource(0) _
-                    & iResource(1).PadLeft(2, "0"c) & iResource(2).PadLeft(2, "0"c)
+                nDate = iYear.Substring(0, Math.Max(0, 4 - iParts(0).Length)) & iParts(0) _
+                    & iParts(1).PadLeft(2, "0"c) & iParts(2).PadLeft(2, "0"c)
         End Select
         Return nDate
     End Function

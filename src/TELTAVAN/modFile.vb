@@ -320,7 +320,7 @@ ErrorHandler:
         On Error GoTo ErrorHandler
 
         Dim SaveFileDialog1 As New System.Windows.Forms.SaveFileDialog
-        Dim kara_time As String
+        Dim line_text As String
         Dim swTEXT As System.IO.StreamWriter
         Dim lp As Integer, lp2 As Integer
 
@@ -349,34 +349,34 @@ ErrorHandler:
 
                 ' A cancelled dialog leaves the "*.TXT" placeholder, so this runs only for a
                 ' chosen file. That file is overwritten, not appended, in code page 932.
-                kara_time = ""
+                line_text = ""
 
                 'フィールド見出し出力 2009/04/30
                 For lp = 1 To xlist.Columns.Count
                     ' Tabs go only between fields: three columns give "A<tab>B<tab>C".
-                    If lp <> 1 Then kara_time = kara_time & vbTab
-                    kara_time = kara_time & xlist.Columns(lp - 1).Text
+                    If lp <> 1 Then line_text = line_text & vbTab
+                    line_text = line_text & xlist.Columns(lp - 1).Text
                 Next
 
                 'オープン 2009/04/30
                 swTEXT = My.Computer.FileSystem.OpenTextFileWriter(.FileName, False, System.Text.Encoding.GetEncoding(932))
 
                 'フィールド見出し出力 2009/04/30
-                swTEXT.WriteLine(kara_time)
+                swTEXT.WriteLine(line_text)
 
                 'フィールド内容出力 2009/04/30
                 For lp = 1 To xlist.Items.Count
                     ' With MultiSelect off every row is written; with it on, only checked rows.
                     If xlist.MultiSelect = False Or xlist.Items(lp - 1).Checked Then
-                        kara_time = ""
+                        line_text = ""
 
                         For lp2 = 1 To xlist.Columns.Count
-                            If lp2 <> 1 Then kara_time = kara_time & vbTab
+                            If lp2 <> 1 Then line_text = line_text & vbTab
                             ' SubItems(0) is the item's own text, so the first column is included.
-                            kara_time = kara_time & xlist.Items(lp - 1).SubItems(lp2 - 1).Text
+                            line_text = line_text & xlist.Items(lp - 1).SubItems(lp2 - 1).Text
                         Next
 
-                        swTEXT.WriteLine(kara_time)
+                        swTEXT.WriteLine(line_text)
                     End If
                 Next
 
