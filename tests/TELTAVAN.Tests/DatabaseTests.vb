@@ -55,18 +55,18 @@ Public Class DatabaseTests
         ' kg_set gives the name, or "" for a missing code, and leaves the recordset closed.
         Assert.Equal({"工事A", ""}, {kg_set(rs, 123), kg_set(rs, 124)})
         Assert.Null(rs)
-        Assert.Equal({0, 9}, {kg_select(rs, 2, 1, 123), kg_select(rs, 2, 1, 9)})
+        Assert.Equal({0, 9}, {kg_select(rs, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockReadOnly, 123), kg_select(rs, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockReadOnly, 9)})
         ' rf_select gives the rows of a month and job in RF_SEQ order.
-        Assert.Equal(0, rf_select(rs, 3, 1, 202404, 123))
+        Assert.Equal(0, rf_select(rs, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockReadOnly, 202404, 123))
         Dim seqs As New List(Of Integer)
         Do Until rs.EOF
             seqs.Add(ado_set(rs, "RF_SEQ"))
             rs.MoveNext()
         Loop
         Assert.Equal({1, 2, 3}, seqs)
-        Assert.Equal(9, rf_select(rs, 3, 1, 202405, 123))
+        Assert.Equal(9, rf_select(rs, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockReadOnly, 202405, 123))
         ' cf_select sends code 1 as "01".
-        Assert.Equal({0, 9}, {cf_select(rs, 2, 1, 1), cf_select(rs, 2, 1, 2)})
+        Assert.Equal({0, 9}, {cf_select(rs, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockReadOnly, 1), cf_select(rs, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockReadOnly, 2)})
     End Sub
 
     <Fact>
@@ -74,7 +74,7 @@ Public Class DatabaseTests
         Db.Fresh()
         Db.Exec("insert into RF (RF_SIME, RF_KG_NM, RF_SUU, RF_YMD) values (202404, '工事A', 2.5, NULL)")
         Dim rs As ADODB.Recordset = Nothing
-        ado_open(rs, "select * from RF", 3, 1)
+        ado_open(rs, "select * from RF", CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockReadOnly)
         ado_movefirst(rs)
         Dim values() As Object = {ado_set(rs, "RF_SIME"), ado_set(rs, "RF_KG_NM"), ado_set(rs, "RF_SUU"), ado_set(rs, "RF_YMD"), ado_set(rs, "RF_GAK"), ado_set(rs, "NO_SUCH")}
         Assert.Equal(New Object() {202404, "工事A", 2.5, "", 0.0, DBNull.Value}, values)
@@ -88,7 +88,7 @@ Public Class DatabaseTests
         data_Connection.BeginTrans()
         Db.Exec("delete from KG")
         Dim rs As ADODB.Recordset = Nothing
-        ado_open(rs, "KG", 2, 3)
+        ado_open(rs, "KG", CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
         rs.AddNew()
         rs.Fields("KG_CD").Value = 2
         rs.Update()

@@ -57,7 +57,7 @@ Public Class ModProgTests
             group.Controls.Add(kept)
             top.Controls.AddRange({code, inner, group, check})
             Dim rs As ADODB.Recordset = Nothing
-            ado_open(rs, "KG", 2, 3)
+            ado_open(rs, "KG", CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
             rs.AddNew()
             Assert.Throws(Of IndexOutOfRangeException)(Sub() frm_ctof(rs, top.Controls))
             rs.Update()
@@ -65,7 +65,7 @@ Public Class ModProgTests
             frm_clr(top.Controls)
             Assert.Equal({"", "", "kept", "False"}, {code.Text, name.Text, kept.Text, check.Checked.ToString()})
             Assert.Equal({"42|工事A"}, Db.Rows("select KG_CD,KG_NM from KG"))
-            kg_select(rs, 2, 1, 42)
+            kg_select(rs, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockReadOnly, 42)
             frm_ftoc(rs, top.Controls)
             Assert.Equal({"0000042", "工事A"}, {code.Text, name.Text})
              End Sub)
@@ -83,7 +83,7 @@ Public Class ModProgTests
             inner.Controls.Add(name)
             top.Controls.AddRange({code, inner})
             Dim rs As ADODB.Recordset = Nothing
-            kg_select(rs, 2, 3, 7)
+            kg_select(rs, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic, 7)
             panel_ftoc(rs, top)
             Assert.Equal({"7", "inner"}, {code.Text, name.Text})
             code.Text = "8"
