@@ -39,7 +39,7 @@ Partial Public Class frmJiveView
 
             Case System.Windows.Forms.Keys.Pause
                 Me.Location = New System.Drawing.Point(0, 0)
-                Me.Size = New System.Drawing.Point(Me.MinimumSize.Width, Me.MinimumSize.Height)
+                Me.Size = New System.Drawing.Size(Me.MinimumSize.Width, Me.MinimumSize.Height)
 
         End Select
 
@@ -58,7 +58,7 @@ Partial Public Class frmJiveView
             Me.Location = New System.Drawing.Point(xpos, ypos)
         End If
         If xlen <> 0 Or ylen <> 0 Then
-            Me.Size = New System.Drawing.Point(xlen, ylen)
+            Me.Size = New System.Drawing.Size(xlen, ylen)
         End If
 
         Me.Text = titol

@@ -144,7 +144,7 @@ Public Class frmKgMnt
         ' A saved value of 0,0 is treated as no saved position, so a window saved exactly there is
         ' not moved.
         If Left <> 0 Or Top <> 0 Then Me.Location = New System.Drawing.Point(Left, Top)
-        If Width <> 0 Or Height <> 0 Then Me.Size = New System.Drawing.Point(Width, Height)
+        If Width <> 0 Or Height <> 0 Then Me.Size = New System.Drawing.Size(Width, Height)
 
         Call xdata_Enter_set(Pdata.Controls)
         Call crt_clr()

@@ -100,7 +100,7 @@ Public Class frmKgWin
             Me.Location = New Point(xpos, ypos)
         End If
         If xlen <> 0 Or ylen <> 0 Then
-            Me.Size = New Point(xlen, ylen)
+            Me.Size = New Size(xlen, ylen)
         End If
 
         rtncd = 0

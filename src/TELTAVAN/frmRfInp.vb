@@ -192,7 +192,7 @@ Public Class frmRfInp
             Me.Location = New System.Drawing.Point(frmX_start, frmY_start)
         End If
         If frmX_size <> 0 Or frmY_size <> 0 Then
-            Me.Size = New System.Drawing.Point(frmX_size, frmY_size)
+            Me.Size = New System.Drawing.Size(frmX_size, frmY_size)
         End If
         Call xdata_Enter_set(Pdata.Controls)    'コントロールにＣＯＮＴＲＯＬを入
 

@@ -120,7 +120,7 @@ Public Class frmRfWin
         End If
 
         If xlen <> 0 Or ylen <> 0 Then
-            Me.Size = New System.Drawing.Point(xlen, ylen)
+            Me.Size = New System.Drawing.Size(xlen, ylen)
         End If
 
 

@@ -160,7 +160,7 @@ Public Class frmSkPrt
       Me.Location = New Point(w_left, w_top)
     End If
     If w_width <> 0 Or w_height <> 0 Then
-      Me.Size = New Point(w_width, w_height)
+      Me.Size = New Size(w_width, w_height)
     End If
     '   IGtbl初期化
     For i = 0 To 1
